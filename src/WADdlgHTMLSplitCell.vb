@@ -144,4 +144,12 @@ Friend Class WADdlgHTMLSplitCell
             End If
         End If
     End Sub
+
+    ''' <summary>
+    ''' Fills mPoints with the polyline of the rows x cols grid over Panel1; mPoints(2) is the
+    ''' bottom-right corner of the first cell.
+    ''' </summary>
+    Private Sub CalcPoints()
+        mPoints = WADctlTableSize.GridPoints(Panel1.Width, Panel1.Height, mRows, mCols)
+    End Sub
 End Class

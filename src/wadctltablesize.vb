@@ -300,4 +300,35 @@ Public Class WADctlTableSize
         nudRows_ValueChanged(Nothing, Nothing)
     End Sub
 
+    ''' <summary>
+    ''' Fills mPoints with the polyline that draws the rows x cols grid over the panel: the first
+    ''' cell's outline, so that mPoints(2) is its bottom-right corner, then the inner column lines
+    ''' and the inner row lines, joined along the border.
+    ''' </summary>
+    Private Sub CalcPoints()
+        mPoints = GridPoints(pnlSizeContent.Width, pnlSizeContent.Height, mRows, mCols)
+    End Sub
+
+    Friend Shared Function GridPoints(ByVal iWidth As Single, ByVal iHeight As Single, ByVal iRows As Integer, ByVal iCols As Integer) As PointF()
+        Dim lRows As Integer = Math.Max(1, iRows)
+        Dim lCols As Integer = Math.Max(1, iCols)
+        Dim lCellWidth As Single = iWidth / lCols
+        Dim lCellHeight As Single = iHeight / lRows
+        Dim lPoints As New List(Of PointF) From {New PointF(0, 0), New PointF(0, lCellHeight), New PointF(lCellWidth, lCellHeight), New PointF(lCellWidth, 0)}
+        Dim lAtTop As Boolean = True
+        For lCol As Integer = 1 To lCols - 1
+            lPoints.Add(New PointF(lCol * lCellWidth, If(lAtTop, iHeight, 0)))
+            lAtTop = Not lAtTop
+            If lCol < lCols - 1 Then lPoints.Add(New PointF((lCol + 1) * lCellWidth, If(lAtTop, 0, iHeight)))
+        Next
+        lPoints.Add(New PointF(iWidth, If(lAtTop, 0, iHeight)))
+        Dim lAtRight As Boolean = True
+        For lRow As Integer = 1 To lRows - 1
+            lPoints.Add(New PointF(If(lAtRight, iWidth, 0), lRow * lCellHeight))
+            lAtRight = Not lAtRight
+            lPoints.Add(New PointF(If(lAtRight, iWidth, 0), lRow * lCellHeight))
+        Next
+        Return lPoints.ToArray
+    End Function
+
 End Class
