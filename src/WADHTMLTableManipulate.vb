@@ -1220,7 +1220,7 @@ Public Class WADHTMLTableManipulate
                    lLocation.starty = lLocation.y AndAlso _
                    lLocation.Cell.rowSpan > 1 AndAlso _
                    lLocation.startx = lLocation.x Then
-                    lNewLocation = GetObjectAt(lColNo, iRowNo)
+                    lNewLocation = GetObjectAt(lColNo, iRowNo + 1)
                     lNewCell = CType(lNewLocation.Row().insertCell(lNewLocation.CellsToLeft), IHTMLTableCell)
                     CopyTDTHStyleFrom(lColNo, iRowNo, lNewCell)
                     lNewCell.colSpan = lLocation.Cell.colSpan
@@ -1527,8 +1527,8 @@ Public Class WADHTMLTableManipulate
                    lCellLocation.starty = iys Then
                     Return EnumMergeResults.NotPossibleLeaksOut
                 ElseIf Not lCellLocation.Cell Is Nothing AndAlso _
-                       lCellLocation.startx + lCellLocation.Cell.colSpan = ixe AndAlso _
-                       lCellLocation.starty + lCellLocation.Cell.rowSpan = iye Then
+                       lCellLocation.startx + lCellLocation.Cell.colSpan - 1 = ixe AndAlso _
+                       lCellLocation.starty + lCellLocation.Cell.rowSpan - 1 = iye Then
                     'Cell Exactly fits
                     Return EnumMergeResults.Done
                 End If
@@ -1710,7 +1710,7 @@ Public Class WADHTMLTableManipulate
             ' row.
             If iRowNo = 0 Then
                 lRow = CType(mTable.insertRow(0), IHTMLTableRow)
-                AssureRowLength(lRow, NoColumns)
+                AssureRowLength(lRow, NoColumns - 1)
                 For Each lCell In lRow.cells
                     CopyTDTHStyleFrom(lCell.cellIndex, 1, lCell)
                 Next
@@ -1719,7 +1719,7 @@ Public Class WADHTMLTableManipulate
                 ' existing row.
                 iRowNo = NoRows
                 lRow = CType(mTable.insertRow(iRowNo), IHTMLTableRow)
-                AssureRowLength(lRow, NoColumns)
+                AssureRowLength(lRow, NoColumns - 1)
                 For Each lCell In lRow.cells
                     CopyTDTHStyleFrom(lCell.cellIndex, iRowNo - 1, lCell)
                 Next
