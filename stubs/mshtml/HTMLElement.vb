@@ -363,6 +363,10 @@ Namespace mshtml
         Private Sub SetValue(ByVal iProperty As String, ByVal iValue As Object)
             Dim lName As String = CssName(iProperty)
             Dim lValue As String = Convert.ToString(iValue)
+            ' As IE does for a page in quirks mode, a bare number given for a length means pixels.
+            Dim lNumber As Double
+            If (lName = "width" OrElse lName = "height" OrElse lName = "border-width") AndAlso
+               Double.TryParse(lValue, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, lNumber) Then lValue &= "px"
             Dim lList As List(Of KeyValuePair(Of String, String)) = Declarations()
             Dim lIndex As Integer = lList.FindIndex(Function(d) d.Key = lName)
             If String.IsNullOrEmpty(lValue) Then

@@ -29,12 +29,13 @@ Namespace dramevel.bi.et.wad
 
         Private Shared Function Show(ByVal title As String, ByVal text As String, ByVal buttons As MsgBoxResult()) As MsgBoxResult
             Using lForm As New Form
+                lForm.Name = "MessageBox"
                 lForm.Text = title
                 lForm.FormBorderStyle = FormBorderStyle.FixedDialog
                 lForm.StartPosition = FormStartPosition.CenterScreen
                 lForm.ClientSize = New Size(420, 150)
                 lForm.ShowInTaskbar = False
-                Dim lLabel As New Label With {.Text = text, .Location = New Point(12, 12), .Size = New Size(396, 90)}
+                Dim lLabel As New Label With {.Name = "lblText", .Text = text, .Location = New Point(12, 12), .Size = New Size(396, 90)}
                 lForm.Controls.Add(lLabel)
                 Dim lResult As MsgBoxResult = buttons(buttons.Length - 1)
                 For i As Integer = 0 To buttons.Length - 1

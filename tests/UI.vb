@@ -1,0 +1,72 @@
+''' <summary>Drives windows the way a user does: shows them, clicks, answers message boxes.</summary>
+Friend Module UI
+
+    ''' <summary>
+    ''' Shows the dialog modally; the user's steps run once it is shown. A failing step closes the
+    ''' dialog and is rethrown.
+    ''' </summary>
+    Friend Function ShowModal(ByVal iDialog As Form, ByVal iSteps As Action) As DialogResult
+        Dim lFailure As Exception = Nothing
+        AddHandler iDialog.Shown, Sub() iDialog.BeginInvoke(Sub()
+                                                                 Try
+                                                                     iSteps()
+                                                                 Catch ex As Exception
+                                                                     lFailure = ex
+                                                                     iDialog.DialogResult = DialogResult.Abort
+                                                                 End Try
+                                                             End Sub)
+        Dim lResult As DialogResult = iDialog.ShowDialog()
+        If lFailure IsNot Nothing Then Throw New Exception("Step failed: " & lFailure.Message, lFailure)
+        Return lResult
+    End Function
+
+    Friend Function Find(Of T As Control)(ByVal iParent As Control, ByVal iName As String) As T
+        Dim lFound As Control() = iParent.Controls.Find(iName, True)
+        If lFound.Length = 0 Then Throw New ArgumentException("No control " & iName)
+        Return CType(lFound(0), T)
+    End Function
+
+    Friend Function FindType(Of T As Control)(ByVal iParent As Control) As T
+        For Each lChild As Control In iParent.Controls
+            If TypeOf lChild Is T Then Return CType(lChild, T)
+            Dim lFound As T = FindType(Of T)(lChild)
+            If lFound IsNot Nothing Then Return lFound
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>Types a value into a grid cell and leaves the cell, as the user does.</summary>
+    Friend Sub EditGridCell(ByVal iGrid As DataGrid, ByVal iRow As Integer, ByVal iColumn As Integer, ByVal iValue As String)
+        iGrid(iRow, iColumn) = iValue
+        CType(iGrid.BindingContext(iGrid.DataSource, iGrid.DataMember), CurrencyManager).EndCurrentEdit()
+    End Sub
+
+    ''' <summary>
+    ''' Answers every message box shown while the action runs with the first of the given buttons
+    ''' it has, and returns their texts.
+    ''' </summary>
+    Friend Function AnsweringMessages(ByVal iAction As Action, ByVal ParamArray iAnswers() As String) As List(Of String)
+        Dim lTexts As New List(Of String)
+        Using lTimer As New Timer With {.Interval = 50}
+            AddHandler lTimer.Tick, Sub()
+                                        For Each lForm As Form In Application.OpenForms
+                                            If lForm.Name <> "MessageBox" OrElse Not lForm.Visible Then Continue For
+                                            lTexts.Add(Find(Of Label)(lForm, "lblText").Text)
+                                            Dim lButtons As List(Of Button) = lForm.Controls.OfType(Of Button)().ToList
+                                            For Each lAnswer As String In iAnswers
+                                                Dim lButton As Button = lButtons.Find(Function(b) b.Text = lAnswer)
+                                                If lButton IsNot Nothing Then
+                                                    lButton.PerformClick()
+                                                    Exit For
+                                                End If
+                                            Next
+                                            Exit For
+                                        Next
+                                    End Sub
+            lTimer.Start()
+            iAction()
+        End Using
+        Return lTexts
+    End Function
+
+End Module
