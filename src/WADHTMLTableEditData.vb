@@ -320,7 +320,7 @@ Friend Class WADHTMLTableEditData
             End If
 
             If PercentSum > 100 Then
-                mErrorMessage = "Sum of % Entries > 0 "
+                mErrorMessage = "Sum of % Entries > 100"
             End If
 
         End Function

@@ -135,10 +135,10 @@ Public Class DialogTests
                 Assert.Equal("<HERE>No Valid Token found", Validate(f, "Main:"))
                 Assert.Equal("<HERE>Column indices must be monotonous (3)", Validate(f, "<3>10%;<2>10%"))
                 Assert.Equal("<HERE>Use only one or zero + Ranges", Validate(f, "<1+>1*;<3+>2*"))
-                Assert.Equal("<HERE>Sum of % Entries > 0 ", Validate(f, "60%;50%"))
+                Assert.Equal("<HERE>Sum of % Entries > 100", Validate(f, "60%;50%"))
                 Assert.Equal("", Validate(f, "<1-3>10%;<3>5px"))
                 f.cmbEntries.Text = "60%;50%"
-                Assert.Equal("Sum of % Entries > 0 ", f.txtError.Text)
+                Assert.Equal("Sum of % Entries > 100", f.txtError.Text)
             End Sub)
     End Sub
 
