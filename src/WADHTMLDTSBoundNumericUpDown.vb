@@ -73,6 +73,15 @@ Friend Class WADHTMLDTSBoundNumericUpDown : Inherits NumericUpDown
 
 
     ''' <summary>
+    ''' An assigned Text counts as an edit, so Value follows it at once, as on .NET (Mono's
+    ''' UpDownBase keeps the old Value until the box is validated).
+    ''' </summary>
+    Protected Overrides Sub OnTextChanged(ByVal e As System.EventArgs)
+        UserEdit = True
+        MyBase.OnTextChanged(e)
+    End Sub
+
+    ''' <summary>
     ''' Both this handler and ValueChanged write Value as a decimal string to the bound row.
     ''' </summary>
     Private Sub WADHTMLDTSBoundTextedit_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.TextChanged

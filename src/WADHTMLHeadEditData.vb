@@ -92,7 +92,6 @@ Friend Class WADHTMLHeadEditData
         ' remove all linkes that are to much
         While i < Links.length
             CType(Links.item(i, Missing.Value), IHTMLDOMNode).removeNode(True)
-            i += 1
         End While
     End Sub
 

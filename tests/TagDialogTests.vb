@@ -7,15 +7,15 @@ Public Class TagDialogTests
     Private Const cDiv As String = "<div id=""d1"" class=""box"" title=""old"" style=""width: 100px; background-color: #ffeecc; border-width: 2px; border-style: solid"">text</div>"
 
     ''' <summary>Opens the tag dialog on the element as the designer does and runs the user's steps.</summary>
-    Private Shared Function EditInDialog(ByVal iElement As IHTMLElement, ByVal iSteps As Action(Of WADdlgHTMLTagHost)) As DialogResult
+    Friend Shared Function EditInDialog(ByVal iElement As IHTMLElement, ByVal iSteps As Action(Of WADdlgHTMLTagHost), Optional ByVal iIsInsertion As Boolean = False) As DialogResult
         Using lDialog As New WADdlgHTMLTagHost
-            lDialog.IsInsertion = False
+            lDialog.IsInsertion = iIsInsertion
             lDialog.TheObject = iElement
             Return ShowModal(lDialog, Sub() iSteps(lDialog))
         End Using
     End Function
 
-    Private Shared Function ShowTab(ByVal iDialog As WADdlgHTMLTagHost, ByVal iPage As Integer) As WADctlAlterTagGeneric
+    Friend Shared Function ShowTab(ByVal iDialog As WADdlgHTMLTagHost, ByVal iPage As Integer) As WADctlAlterTagGeneric
         Dim lTabs As WADctlAlterTagGeneric = FindType(Of WADctlAlterTagGeneric)(iDialog)
         lTabs.tabTagEdit.SelectedIndex = iPage
         Application.DoEvents()
@@ -78,12 +78,12 @@ Public Class TagDialogTests
 
     <Fact>
     Public Sub RejectedValueWarnsAndAsksToCorrect()
-        Dim lImg As IHTMLElement = Parse("<img id=""i"" src=""a.gif"" hspace=""3"">").getElementById("i")
+        Dim lCell As IHTMLElement = Parse("<table><tr><td id=""c"" colspan=""2"">x</td></tr></table>").getElementById("c")
         Dim lMessages As New List(Of String)
-        Dim lResult As DialogResult = EditInDialog(lImg,
+        Dim lResult As DialogResult = EditInDialog(lCell,
             Sub(d)
                 Dim lAttributes As WADctlAlterAttributes = ShowTab(d, 1).ctlAttributes
-                lAttributes.txtPropertyName.Text = "hspace"
+                lAttributes.txtPropertyName.Text = "colSpan"
                 EditGridCell(lAttributes.dtgAttributes, 0, 1, "wide")
                 lMessages = AnsweringMessages(Sub() d.btnOK.PerformClick(), "Ok", "Yes")
                 Assert.Equal(DialogResult.None, d.DialogResult)
@@ -91,9 +91,9 @@ Public Class TagDialogTests
             End Sub)
         Assert.Equal(DialogResult.Cancel, lResult)
         Assert.Equal(2, lMessages.Count)
-        Assert.Contains("hspace", lMessages(0))
+        Assert.Contains("colSpan", lMessages(0))
         Assert.Contains("correct your inputs", lMessages(1))
-        Assert.Contains("hspace=""3""", lImg.outerHTML)
+        Assert.Contains("colspan=""2""", lCell.outerHTML)
     End Sub
 
     <Fact>

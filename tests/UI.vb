@@ -69,4 +69,39 @@ Friend Module UI
         Return lTexts
     End Function
 
+    ''' <summary>
+    ''' While the action runs, the first dialog whose title is the given text gets the user's
+    ''' steps, once it is shown.
+    ''' </summary>
+    Friend Sub AnsweringDialog(ByVal iAction As Action, ByVal iTitle As String, ByVal iSteps As Action(Of Form))
+        Dim lDone As Boolean = False
+        Dim lFailure As Exception = Nothing
+        Using lTimer As New Timer With {.Interval = 50}
+            Dim lDeadline As Date = Now.AddSeconds(10)
+            AddHandler lTimer.Tick, Sub()
+                                        If lDone Then Return
+                                        If Now > lDeadline AndAlso Form.ActiveForm IsNot Nothing Then
+                                            lFailure = New Exception("Unexpected dialog " & Form.ActiveForm.Text)
+                                            Form.ActiveForm.Close()
+                                        End If
+                                        For Each lForm As Form In Application.OpenForms
+                                            If lForm.Text = iTitle AndAlso lForm.Visible Then
+                                                lDone = True
+                                                Try
+                                                    iSteps(lForm)
+                                                Catch ex As Exception
+                                                    lFailure = ex
+                                                    lForm.Close()
+                                                End Try
+                                                Exit For
+                                            End If
+                                        Next
+                                    End Sub
+            lTimer.Start()
+            iAction()
+        End Using
+        If lFailure IsNot Nothing Then Throw New Exception("Dialog step failed: " & lFailure.Message, lFailure)
+        If Not lDone Then Throw New Exception("No dialog " & iTitle)
+    End Sub
+
 End Module

@@ -1,0 +1,226 @@
+Imports System.IO
+Imports dramevel.bi.et.wad.wadhtmlediting
+Imports dramevel.bi.et.common.BExXMLServices
+
+Public Class CustomEditorTests
+
+    Private Shared Function EditInDialog(ByVal iElement As IHTMLElement, ByVal iSteps As Action(Of WADdlgHTMLTagHost), Optional ByVal iIsInsertion As Boolean = False) As DialogResult
+        Return TagDialogTests.EditInDialog(iElement, iSteps, iIsInsertion)
+    End Function
+
+    <Fact>
+    Public Sub TableEditorReshapesTheTableAndAppliesTheStyle()
+        Dim lStyles As DTSTableStyles.TABLESTYLESDataTable = WADHTMLEditingConfiguration.DefInstance.DataSetTableStyles.TABLESTYLES
+        If lStyles.Select("STYLENAME='Striped'").Length = 0 Then
+            Dim lRow As DTSTableStyles.TABLESTYLESRow = lStyles.NewTABLESTYLESRow
+            lRow.STYLENAME = "Striped"
+            lRow.TABLECLASSNAME = "striped"
+            lRow.TDCLASSNAME = "stripe"
+            lStyles.Rows.Add(lRow)
+        End If
+        Dim lTable As IHTMLTable = Table(Parse(Grid("a b c/d e f/g h i")))
+        EditInDialog(CType(lTable, IHTMLElement),
+            Sub(d)
+                Dim lEditor As WADctlHTMLEditTable = FindType(Of WADctlHTMLEditTable)(d)
+                Assert.Equal(3, lEditor.ctlSize.Rows)
+                Assert.Equal(3, lEditor.ctlSize.Cols)
+                Assert.Equal(0D, lEditor.nudNumHeaderRow.Value)
+                Assert.Equal("(diverse)", lEditor.cmbTableStyle.Text)
+                lEditor.ctlSize.nudRows.Value = 4
+                lEditor.ctlSize.nudCOLs.Value = 2
+                lEditor.nudNumHeaderRow.Value = 1
+                lEditor.txtSizeWidth.Text = "50%"
+                lEditor.cmbTableStyle.Text = "Striped"
+                d.btnOK.PerformClick()
+            End Sub)
+        Assert.Equal(4, lTable.rows.length)
+        Assert.Equal(1, WADHTMLTableManipulate.DetermineHeaderRowCount(lTable))
+        Assert.Equal(2, WADHTMLTableManipulate.DetermineColCount(lTable))
+        Assert.Equal("50%", lTable.width)
+        Assert.Equal("striped", CType(lTable, IHTMLElement).className)
+        Assert.Equal("stripe", WADHTMLTableManipulate.DetermineTDStyle(lTable))
+
+        Dim lNew As IHTMLTable = Table(Parse("<table id=""t""><tr><td>x</td></tr></table>"))
+        EditInDialog(CType(lNew, IHTMLElement), Sub(d) d.btnOK.PerformClick(), True)
+        Assert.Equal("100%", lNew.width)
+    End Sub
+
+    <Fact>
+    Public Sub MaintainTableStylesKeepsRevertsAndSaves()
+        Dim lStyles As DTSTableStyles.TABLESTYLESDataTable = WADHTMLEditingConfiguration.DefInstance.DataSetTableStyles.TABLESTYLES
+        Dim lRow As DTSTableStyles.TABLESTYLESRow = lStyles.NewTABLESTYLESRow
+        lRow.STYLENAME = "Plain"
+        lStyles.Rows.Add(lRow)
+        lStyles.AcceptChanges()
+        Dim lIndex As Integer = lStyles.Rows.IndexOf(lRow)
+        Try
+            Using lDialog As New WADdlgHTMLMaintainTableStyles
+                ShowModal(lDialog, Sub()
+                                       EditGridCell(lDialog.dtgTableStyles, lIndex, 0, "Dropped")
+                                       lDialog.btnCancel.PerformClick()
+                                   End Sub)
+            End Using
+            Assert.Equal("Plain", lRow.STYLENAME)
+            Dim lFile As String = dramevel.bi.et.common.BExFileServices.ResolveFilename(dramevel.bi.et.wad.wadconst.Resources.DTSTableStylesUSER)
+            File.Delete(lFile)
+            Using lDialog As New WADdlgHTMLMaintainTableStyles
+                ShowModal(lDialog, Sub()
+                                       EditGridCell(lDialog.dtgTableStyles, lIndex, 0, "Kept")
+                                       lDialog.btnSaveNow.PerformClick()
+                                       lDialog.btnOK.PerformClick()
+                                   End Sub)
+            End Using
+            Assert.Equal("Kept", lRow.STYLENAME)
+            Assert.Equal(DataRowState.Unchanged, lRow.RowState)
+            Assert.Contains("<STYLENAME>Kept</STYLENAME>", File.ReadAllText(lFile))
+        Finally
+            lRow.Delete()
+            lStyles.AcceptChanges()
+        End Try
+    End Sub
+
+    Private Const cHead As String = "<html><head><title>Old</title><link rel=""stylesheet"" href=""a.css"" media=""screen"">" &
+        "<link rel=""stylesheet"" href=""b.css""><link rel=""stylesheet"" href=""c.css""></head><body></body></html>"
+
+    Private Shared Sub EditHead(ByVal iDoc As mshtml.HTMLDocument, ByVal iSteps As Action(Of WADctlHTMLEditHead))
+        Dim lHead As IHTMLElement = CType(iDoc.documentElement.children, IHTMLElementCollection).item(0)
+        EditInDialog(lHead, Sub(d)
+                                iSteps(FindType(Of WADctlHTMLEditHead)(d))
+                                d.btnOK.PerformClick()
+                            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub HeadEditorRewritesTitleAndStyleSheetLinks()
+        Dim lDoc As mshtml.HTMLDocument = mshtml.HTMLDocument.Parse(cHead)
+        EditHead(lDoc, Sub(e)
+                           Assert.Equal("Old", e.txtTitle.Text)
+                           Assert.Equal(3, e.dtgStyleSheets.BindingContext(e.dtgStyleSheets.DataSource).Count)
+                           Assert.Equal("screen", e.dtgStyleSheets(0, 1))
+                           e.txtTitle.Text = "New"
+                           Dim lRows As CurrencyManager = CType(e.dtgStyleSheets.BindingContext(e.dtgStyleSheets.DataSource), CurrencyManager)
+                           lRows.RemoveAt(2)
+                           lRows.RemoveAt(1)
+                           lRows.AddNew()
+                           EditGridCell(e.dtgStyleSheets, 1, 0, "d.css")
+                       End Sub)
+        Dim lHead As String = CType(lDoc.documentElement.children, IHTMLElementCollection).item(0).outerHTML
+        Assert.Contains("<TITLE>New</TITLE>", lHead)
+        Assert.Contains("href=""a.css""", lHead)
+        Assert.Contains("href=""d.css""", lHead)
+        Assert.DoesNotContain("b.css", lHead)
+        Assert.DoesNotContain("c.css", lHead)
+    End Sub
+
+    <Fact>
+    Public Sub HeadEditorRemovesEverySurplusLink()
+        Dim lDoc As mshtml.HTMLDocument = mshtml.HTMLDocument.Parse(cHead)
+        EditHead(lDoc, Sub(e)
+                           Dim lRows As CurrencyManager = CType(e.dtgStyleSheets.BindingContext(e.dtgStyleSheets.DataSource), CurrencyManager)
+                           lRows.RemoveAt(2)
+                           lRows.RemoveAt(1)
+                       End Sub)
+        Assert.Equal(1, CType(CType(lDoc.documentElement, IHTMLElement2).getElementsByTagName("LINK"), IHTMLElementCollection).length)
+    End Sub
+
+    <Fact>
+    Public Sub PictureEditorShowsAndWritesTheImageAttributes()
+        Dim lRepository As String = Path.Combine(Path.GetTempPath, "wadmime")
+        Directory.CreateDirectory(Path.Combine(lRepository, "sap/bw/mime"))
+        File.WriteAllBytes(Path.Combine(lRepository, "sap/bw/mime/logo.gif"), {71, 73, 70})
+        dramevel.bi.et.common.BexMime.Browser.RepositoryFolder = lRepository
+        Dim lImg As IHTMLElement = Parse("<img id=""i"" src=""a.gif"" alt=""A"" border=""1"" align=""left"" hspace=""3"" vspace=""4"">").getElementById("i")
+        EditInDialog(lImg,
+            Sub(d)
+                Dim lEditor As ctlEditPicture = FindType(Of ctlEditPicture)(d)
+                Assert.Equal("a.gif", lEditor.txtURL.Text)
+                Assert.Equal("A", lEditor.txtAlternate.Text)
+                Assert.Equal(1D, lEditor.nudBorder.Value)
+                Assert.Equal("left", lEditor.cmbAlignment.Text.ToLower)
+                Assert.Equal(3D, lEditor.txtSpacingHoriz.Value)
+                Assert.Equal(4D, lEditor.txtSpacingVert.Value)
+                lEditor.txtAlternate.Text = "Logo"
+                lEditor.txtSpacingHoriz.Value = 7
+                AnsweringDialog(Sub() Find(Of Button)(lEditor.txtURL, "btnPickURL").PerformClick(), "MIME Repository",
+                                Sub(f)
+                                    Dim lList As ListBox = Find(Of ListBox)(f, "lstFiles")
+                                    lList.SelectedItem = "/sap/bw/mime/logo.gif"
+                                    f.AcceptButton.PerformClick()
+                                End Sub)
+                d.btnOK.PerformClick()
+            End Sub)
+        Assert.Contains("src=""bwmimerep:///sap/bw/mime/logo.gif""", lImg.outerHTML)
+        Assert.Contains("alt=""Logo""", lImg.outerHTML)
+        Assert.Contains("hspace=""7""", lImg.outerHTML)
+        Assert.True(File.Exists(Path.Combine(Path.GetTempPath, "bw/MIME/sap/bw/mime/logo.gif")))
+    End Sub
+
+    Private Shared Sub PickInValueHelp(ByVal iPicker As Control, ByVal iService As String, ByVal iXml As String)
+        AnsweringDialog(Sub() Find(Of Button)(iPicker, "btnPickURL").PerformClick(), iService,
+                        Sub(f)
+                            Find(Of TextBox)(f, "txtXML").Text = iXml
+                            f.AcceptButton.PerformClick()
+                        End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TextLabelStoresThePickedTextPackedAndShowsIt()
+        Dim lLabel As IHTMLElement = Parse("<label id=""l"">old</label>").getElementById("l")
+        WADctlHTMLEditBITEXT.MakeBITextNode(lLabel)
+        Assert.True(BExXMLDoc.isPackedAttribute(CStr(lLabel.getAttribute("title"))))
+        Assert.Equal("REPL", lLabel.getAttribute("SAPBWTEMP"))
+        Const cText As String = "<bi:text xmlns:bi=""http://xml.sap.com/2005/01/bi/wad/bisp"" value=""Hello"" />"
+        EditInDialog(lLabel,
+            Sub(d)
+                Dim lEditor As WADctlHTMLEditBITEXT = FindType(Of WADctlHTMLEditBITEXT)(d)
+                PickInValueHelp(lEditor.txtKeyText, "F4TEXTATTRIBUTE", cText)
+                Assert.Equal("Hello", lEditor.txtKeyText.txtURL.Text)
+                d.btnOK.PerformClick()
+            End Sub)
+        Assert.Equal("Hello", lLabel.innerText)
+        Assert.Contains("value=""Hello""", BExXMLDoc.unpackAttribute(CStr(lLabel.getAttribute("title"))))
+    End Sub
+
+    <Fact>
+    Public Sub HyperlinkTakesATypedAddressOrAPackedCommand()
+        Dim lDoc As mshtml.HTMLDocument = Parse("<a id=""a1"" href=""old.htm"">x</a><a id=""a2"" href=""old.htm"">y</a>")
+        Dim lTyped As IHTMLElement = lDoc.getElementById("a1")
+        EditInDialog(lTyped,
+            Sub(d)
+                Dim lEditor As ctlEditHyperlink = FindType(Of ctlEditHyperlink)(d)
+                Assert.Equal("old.htm", lEditor.txtURL.txtURL.Text)
+                lEditor.txtURL.txtURL.Text = "new.htm"
+                d.btnOK.PerformClick()
+            End Sub)
+        Assert.Contains("href=""new.htm""", lTyped.outerHTML)
+        Assert.DoesNotContain("sapbwhasattr", lTyped.outerHTML)
+
+        Dim lCommand As IHTMLElement = lDoc.getElementById("a2")
+        EditInDialog(lCommand,
+            Sub(d)
+                Dim lEditor As ctlEditHyperlink = FindType(Of ctlEditHyperlink)(d)
+                PickInValueHelp(lEditor.txtURL, "F4COMMANDATTRIBUTE", "<attribute name=""href""><command name=""SET_VARIABLES"" /></attribute>")
+                Assert.Equal("[command]", lEditor.txtURL.txtURL.Text)
+                d.btnOK.PerformClick()
+            End Sub)
+        Dim lHref As String = CStr(lCommand.getAttribute("href"))
+        Assert.Contains("SET_VARIABLES", BExXMLDoc.unpackAttribute(lHref))
+        Assert.Equal("true", lCommand.getAttribute("sapbwhasattr"))
+    End Sub
+
+    <Fact>
+    Public Sub ScriptEditorBindsTheLanguage()
+        Dim lScript As IHTMLElement = Parse("<script id=""s"" language=""javascript"">var a;</script>").getElementById("s")
+        Dim lBuffer As New WADHTMLElementBuffer(lScript)
+        Using lForm As New Form, lEditor As New WADctlHTMLEditScript
+            lForm.Controls.Add(lEditor)
+            lEditor.ResetTag(lBuffer, False)
+            lForm.Show()
+            Assert.Equal("JavaScript", lEditor.cmbLanguage.Text)
+            lEditor.cmbLanguage.SelectedItem = "VBScript"
+            lBuffer.CommitTagChanges(False)
+        End Using
+        Assert.Contains("language=""VBScript""", lScript.outerHTML)
+    End Sub
+
+End Class
