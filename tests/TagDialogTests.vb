@@ -46,16 +46,20 @@ Public Class TagDialogTests
     End Sub
 
     <Fact>
-    Public Sub CancelDropsTheEdits()
+    Public Sub ApplyCommitsAndCancelDropsTheRest()
         Dim lDiv As IHTMLElement = Parse(cDiv).getElementById("d1")
-        Dim lBefore As String = lDiv.outerHTML
         Dim lResult As DialogResult = EditInDialog(lDiv,
             Sub(d)
-                FindType(Of WADctlHTMLEditDiv)(d).txtWidth.Text = "300px"
+                Dim lEditor As WADctlHTMLEditDiv = FindType(Of WADctlHTMLEditDiv)(d)
+                lEditor.txtWidth.Text = "300px"
+                d.btnApply.PerformClick()
+                Assert.Contains("width: 300px", lDiv.outerHTML)
+                lEditor.txtHeight.Text = "50px"
                 d.btnCancel.PerformClick()
             End Sub)
         Assert.Equal(DialogResult.Cancel, lResult)
-        Assert.Equal(lBefore, lDiv.outerHTML)
+        Assert.Contains("width: 300px", lDiv.outerHTML)
+        Assert.DoesNotContain("height", lDiv.outerHTML)
     End Sub
 
     <Fact>
