@@ -1,4 +1,5 @@
 Imports dramevel.bi.et.wad.ui.Controls
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class WADctlWADHTMLControl
     Inherits dramevel.bi.et.wad.ui.Forms.UserControl
 

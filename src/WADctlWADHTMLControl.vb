@@ -17,6 +17,10 @@ Public Class WADctlWADHTMLControl
     ''' </summary>
     Public Const cInhom As String = "Inhomogeneous"
     Public Event HTMLControlActivated(ByVal iActivated As Boolean)
+    Public Sub New()
+        InitializeComponent()
+        mQueueTimer = New dramevel.bi.et.wad.ui.Forms.Timer(components)
+    End Sub
 #Region "Enums"
     Public Enum IDM
         IDM_ALIGNBOTTOM = 1
@@ -870,7 +874,7 @@ Public Class WADctlWADHTMLControl
         End Get
     End Property
 
-    Private Sub WADctlWADHTMLControl_Disposed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub WADctlWADHTMLControl_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
         ' After this, Navigate, SetHTML, Document and the mode switches become no-ops, and any
         ' pending queued URL is dropped.
         mDisposed = True

@@ -69,4 +69,14 @@ Friend Module UI
         Return lTexts
     End Function
 
+    ''' <summary>Lets the windows work (timers, loads) until the condition holds; fails after the timeout.</summary>
+    Friend Sub WaitFor(ByVal iCondition As Func(Of Boolean), Optional ByVal iTimeoutMs As Integer = 15000)
+        Dim lWatch As Diagnostics.Stopwatch = Diagnostics.Stopwatch.StartNew
+        While Not iCondition()
+            If lWatch.ElapsedMilliseconds > iTimeoutMs Then Throw New TimeoutException("Condition not met in " & iTimeoutMs & " ms")
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+    End Sub
+
 End Module
