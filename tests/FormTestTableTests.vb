@@ -1,6 +1,7 @@
 Imports System.IO
 Imports dramevel.bi.et.common
 
+<Collection("Windows")>
 Public Class FormTestTableTests
 
     Public Sub New()

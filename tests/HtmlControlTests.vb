@@ -1,5 +1,6 @@
 Imports System.IO
 
+<Collection("Windows")>
 Public Class HtmlControlTests
 
     <Fact>

@@ -1,3 +1,4 @@
+<Collection("Windows")>
 Public Class PageGridTests
 
     <Fact>

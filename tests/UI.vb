@@ -80,3 +80,12 @@ Friend Module UI
     End Sub
 
 End Module
+
+''' <summary>
+''' Tests that keep windows open while they pump messages or move the focus run one after another,
+''' after the parallel ones: under Mono, windows of two test threads at once take each other's focus
+''' and can hang.
+''' </summary>
+<CollectionDefinition("Windows", DisableParallelization:=True)>
+Public Class WindowsCollection
+End Class
