@@ -37,6 +37,7 @@ Public Class HtmlControlTests
             lControl.SetFontSize(WADctlWADHTMLControl.cInhom)
             Assert.Equal("Arial", lControl.AxCWADMXBrowser21.FontName)
             Assert.Equal(4, lControl.AxCWADMXBrowser21.fontSize)
+            Assert.Throws(Of FormatException)(Sub() lControl.SetFontSize("x"))
             lControl.ToggleCustomContextMenuActive()
             Assert.Equal(1, lControl.AxCWADMXBrowser21.CustomContextMenuActive)
             lControl.ToggleCustomContextMenuActive()
