@@ -4,10 +4,6 @@ Imports dramevel.bi.et.common.BExXMLServices
 
 Public Class CustomEditorTests
 
-    Private Shared Function EditInDialog(ByVal iElement As IHTMLElement, ByVal iSteps As Action(Of WADdlgHTMLTagHost), Optional ByVal iIsInsertion As Boolean = False) As DialogResult
-        Return TagDialogTests.EditInDialog(iElement, iSteps, iIsInsertion)
-    End Function
-
     <Fact>
     Public Sub TableEditorReshapesTheTableAndAppliesTheStyle()
         Dim lStyles As DTSTableStyles.TABLESTYLESDataTable = WADHTMLEditingConfiguration.DefInstance.DataSetTableStyles.TABLESTYLES

@@ -6,22 +6,6 @@ Public Class TagDialogTests
 
     Private Const cDiv As String = "<div id=""d1"" class=""box"" title=""old"" style=""width: 100px; background-color: #ffeecc; border-width: 2px; border-style: solid"">text</div>"
 
-    ''' <summary>Opens the tag dialog on the element as the designer does and runs the user's steps.</summary>
-    Friend Shared Function EditInDialog(ByVal iElement As IHTMLElement, ByVal iSteps As Action(Of WADdlgHTMLTagHost), Optional ByVal iIsInsertion As Boolean = False) As DialogResult
-        Using lDialog As New WADdlgHTMLTagHost
-            lDialog.IsInsertion = iIsInsertion
-            lDialog.TheObject = iElement
-            Return ShowModal(lDialog, Sub() iSteps(lDialog))
-        End Using
-    End Function
-
-    Friend Shared Function ShowTab(ByVal iDialog As WADdlgHTMLTagHost, ByVal iPage As Integer) As WADctlAlterTagGeneric
-        Dim lTabs As WADctlAlterTagGeneric = FindType(Of WADctlAlterTagGeneric)(iDialog)
-        lTabs.tabTagEdit.SelectedIndex = iPage
-        Application.DoEvents()
-        Return lTabs
-    End Function
-
     <Fact>
     Public Sub EditsADivAndCommitsOnOK()
         Dim lDiv As IHTMLElement = Parse(cDiv).getElementById("d1")

@@ -114,4 +114,20 @@ Friend Module UI
         End While
     End Sub
 
+    ''' <summary>Opens the tag dialog on the element as the designer does and runs the user's steps.</summary>
+    Friend Function EditInDialog(ByVal iElement As IHTMLElement, ByVal iSteps As Action(Of WADdlgHTMLTagHost), Optional ByVal iIsInsertion As Boolean = False) As DialogResult
+        Using lDialog As New WADdlgHTMLTagHost
+            lDialog.IsInsertion = iIsInsertion
+            lDialog.TheObject = iElement
+            Return ShowModal(lDialog, Sub() iSteps(lDialog))
+        End Using
+    End Function
+
+    Friend Function ShowTab(ByVal iDialog As WADdlgHTMLTagHost, ByVal iPage As Integer) As WADctlAlterTagGeneric
+        Dim lTabs As WADctlAlterTagGeneric = FindType(Of WADctlAlterTagGeneric)(iDialog)
+        lTabs.tabTagEdit.SelectedIndex = iPage
+        Application.DoEvents()
+        Return lTabs
+    End Function
+
 End Module

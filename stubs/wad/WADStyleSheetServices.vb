@@ -46,11 +46,7 @@ Namespace dramevel.bi.et.wad.WADStyleSheetServices
         Public Shared Function MapMimes(ByVal url As String, ByVal toStoredForm As Boolean) As String
             If url Is Nothing Then Return url
             Dim lPath As String = url.Replace("\", "/").Replace("%20", " ")
-            If lPath.ToLower.StartsWith("file:///") Then
-                lPath = lPath.Substring("file://".Length)
-            ElseIf lPath.ToLower.StartsWith("file://") Then
-                lPath = lPath.Substring("file://".Length)
-            End If
+            If lPath.ToLower.StartsWith("file://") Then lPath = lPath.Substring("file://".Length)
             Dim lCopies As String = (common.BExFileServices.GetTempPathFN & "bw/MIME/").Replace("\", "/")
             If lPath.ToLower.StartsWith(lCopies.ToLower) Then
                 Return cRepository & "/" & lPath.Substring(lCopies.Length).TrimStart("/"c)
