@@ -98,17 +98,17 @@ Friend Class WADHTMLDTSBoundComboBox
 
     ''' <summary>
     ''' RowChanged fires for every row in the table, so only the bound row, matched by
-    ''' reference, is handled. The comparison keeps the write from raising RowChanged again and
-    ''' re-entering this handler.
+    ''' reference, is handled. Its value is shown in the combo; the comparison keeps the
+    ''' combo's change handlers from writing it back again.
     ''' </summary>
     Private Sub mTable_RowChanged(ByVal sender As Object, ByVal e As System.Data.DataRowChangeEventArgs) Handles mTable.RowChanged
         If e.Row Is mRow Then
             If mTableType = EnumWADDTSTableType.Elements Then
                 Dim lrow As WADHTMLElementProperties.ELEMENTRow = mRow
-                If lrow.VALUE <> Me.Text Then lrow.VALUE = Me.Text
+                If lrow.VALUE <> Me.Text Then Me.Text = lrow.VALUE
             Else
                 Dim lrow As WADHTMLElementProperties.STYLERow = mRow
-                If lrow.VALUE <> Me.Text Then lrow.VALUE = Me.Text
+                If lrow.VALUE <> Me.Text Then Me.Text = lrow.VALUE
             End If
 
         End If
@@ -216,10 +216,10 @@ Friend Class WADHTMLDTSBoundDataSourceComboBox
         If e.Row Is mRow Then
             If mTableType = EnumWADDTSTableType.Elements Then
                 Dim lrow As WADHTMLElementProperties.ELEMENTRow = mRow
-                If lrow.VALUE <> Me.SelectedKey Then lrow.VALUE = Me.SelectedKey
+                If lrow.VALUE <> Me.SelectedKey Then Me.SelectedKey = lrow.VALUE
             Else
                 Dim lrow As WADHTMLElementProperties.STYLERow = mRow
-                If lrow.VALUE <> Me.SelectedKey Then lrow.VALUE = Me.SelectedKey
+                If lrow.VALUE <> Me.SelectedKey Then Me.SelectedKey = lrow.VALUE
             End If
 
         End If

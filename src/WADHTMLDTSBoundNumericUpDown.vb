@@ -36,13 +36,13 @@ Friend Class WADHTMLDTSBoundNumericUpDown : Inherits NumericUpDown
                     common.appl.Log.Debug.Fail("Non unique Propertyname: " & iPropertyname, "")
                 End If
                 Enabled = True
-                mRow = rows(0)
                 Try
                     ' Element values are assigned as text, while style values go through ParseInt.
-                    Me.Text = mRow("VALUE")
+                    Me.Text = rows(0)("VALUE")
                 Catch ex As Exception
                     Me.Text = "Access Error!"
                 End Try
+                mRow = rows(0)
 
                 mTable = mRow.Table
             End If
@@ -58,12 +58,12 @@ Friend Class WADHTMLDTSBoundNumericUpDown : Inherits NumericUpDown
                     common.appl.Log.Debug.Fail("Non unique Propertyname: " & iPropertyname, "")
                 End If
                 Enabled = True
-                mRow = rows(0)
                 Try
-                    Me.Value = ParseInt(mRow("VALUE"))
+                    Me.Value = ParseInt(rows(0)("VALUE"))
                 Catch ex As Exception
                     Me.Text = "Access Error!"
                 End Try
+                mRow = rows(0)
 
                 mTable = mRow.Table
 

@@ -176,7 +176,7 @@ Public Class WADHTMLElementBuffer
     ''' Entries come in pairs: a type, then its name. Pair i lands at index i of both
     ''' MSHTMLTypes and MSHTMLTypeNames, so the order must stay paired. The names are stored as
     ''' INTERFACENAME in ELEMENT rows, and CommitProperties finds the type again by searching
-    ''' for that name. The 42 entries give 21 slots.
+    ''' for that name. The 44 entries give 22 slots.
     ''' </summary>
     Shared Sub New()
         ' List of MSHTML Interfaces - must inherit from ihtmlelement
@@ -221,7 +221,9 @@ Public Class WADHTMLElementBuffer
                                          GetType(mshtml.IHTMLIFrameElement2), _
                                         "mshtml.IHTMLIFrameElement2", _
                                          GetType(mshtml.IHTMLSpanElement), _
-                                        "mshtml.IHTMLSpanElement" _
+                                        "mshtml.IHTMLSpanElement", _
+                                         GetType(mshtml.IHTMLScriptElement), _
+                                        "mshtml.IHTMLScriptElement" _
                                    }
         ' Integer division. An odd entry count would leave the last unpaired type without a
         ' slot.

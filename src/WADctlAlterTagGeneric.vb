@@ -189,6 +189,9 @@ Partial Friend Class WADctlAlterTagGeneric
                 Case "A"
                     Me.ctlCustom = New ctlEditHyperlink()
 
+                Case "SCRIPT"
+                    Me.ctlCustom = New WADctlHTMLEditScript()
+
                 Case Else
                     Me.ctlCustom = New WADctlHTMLCustomStandardTag()
             End Select

@@ -205,18 +205,28 @@ Public Class CustomEditorTests
     End Sub
 
     <Fact>
-    Public Sub ScriptEditorBindsTheLanguage()
-        Dim lScript As IHTMLElement = Parse("<script id=""s"" language=""javascript"">var a;</script>").getElementById("s")
-        Dim lBuffer As New WADHTMLElementBuffer(lScript)
-        Using lForm As New Form, lEditor As New WADctlHTMLEditScript
-            lForm.Controls.Add(lEditor)
-            lEditor.ResetTag(lBuffer, False)
-            lForm.Show()
-            Assert.Equal("JavaScript", lEditor.cmbLanguage.Text)
-            lEditor.cmbLanguage.SelectedItem = "VBScript"
-            lBuffer.CommitTagChanges(False)
-        End Using
-        Assert.Contains("language=""VBScript""", lScript.outerHTML)
+    Public Sub ScriptEditorShowsAndWritesTheTextAndLanguage()
+        Dim lScript As IHTMLElement = Parse("<script id=""s"" language=""VBScript"">MsgBox ""start""</script>").getElementById("s")
+        EditInDialog(lScript,
+            Sub(d)
+                Dim lEditor As WADctlHTMLEditScript = FindType(Of WADctlHTMLEditScript)(d)
+                Assert.True(lEditor.txtScriptText.Enabled)
+                Assert.Equal("MsgBox ""start""", lEditor.txtScriptText.Text)
+                Assert.Equal("VBScript", lEditor.cmbLanguage.Text)
+                lEditor.txtScriptText.Text = "MsgBox ""go"""
+                lEditor.cmbLanguage.SelectedItem = "JavaScript"
+                d.btnOK.PerformClick()
+            End Sub)
+        Assert.Contains("language=""JavaScript""", lScript.outerHTML)
+        Assert.Equal("MsgBox ""go""", CType(lScript, IHTMLScriptElement).text)
+    End Sub
+
+    <Fact>
+    Public Sub OpeningAndOKWithoutAnEditLeavesTheElementAsItWas()
+        Dim lImg As IHTMLElement = Parse("<img id=""i"" src=""a.png"" alt=""x"">").getElementById("i")
+        Dim lBefore As String = lImg.outerHTML
+        EditInDialog(lImg, Sub(d) d.btnOK.PerformClick())
+        Assert.Equal(lBefore, lImg.outerHTML)
     End Sub
 
 End Class

@@ -7,7 +7,8 @@ Public Class PageGridTests
         Dim lA4 As DataRow = lPresets.Rows.Add("Test A4", 794, 1123, 0, 0)
         Dim lLetter As DataRow = lPresets.Rows.Add("Test Letter", 816, 1056, 5, 5)
         Try
-            Dim lBrowser As New AxSAPWADMXHTML.AxCWADMXBrowser2 With {.GridSizeX = 8, .GridOffsetY = 3}
+            ' The browser's page is the second preset, which is selected.
+            Dim lBrowser As New AxSAPWADMXHTML.AxCWADMXBrowser2 With {.GridSizeX = 8, .GridOffsetY = 3, .PageSizeX = 816, .PageSizeY = 1056, .PageOffsetX = 5, .PageOffsetY = 5}
             Dim lMessages As New List(Of String)
             Using lDialog As New frmPageGridSettings
                 lDialog.WebBrowser = lBrowser
@@ -15,13 +16,13 @@ Public Class PageGridTests
                     Sub()
                         Assert.Equal("8", lDialog.txtGridSizeX.Text)
                         Assert.Equal("3", lDialog.txtGridOffsetY.Text)
-                        Assert.Equal("794", lDialog.txtPageSizeX.Text)
-                        Assert.Equal("Test A4", lDialog.cmbPageSizes.Text)
+                        Assert.Equal("816", lDialog.txtPageSizeX.Text)
+                        Assert.Equal("Test Letter", lDialog.cmbPageSizes.Text)
                         Assert.Equal(Color.Black, lDialog.cmbPageSizes.ForeColor)
 
-                        lDialog.cmbPageSizes.SelectedIndex = lPresets.Rows.IndexOf(lLetter)
-                        Assert.Equal("1056", lDialog.txtPageSizeY.Text)
-                        Assert.Equal("5", lDialog.txtPageOffsetX.Text)
+                        lDialog.cmbPageSizes.SelectedIndex = lPresets.Rows.IndexOf(lA4)
+                        Assert.Equal("1123", lDialog.txtPageSizeY.Text)
+                        Assert.Equal("0", lDialog.txtPageOffsetX.Text)
 
                         lMessages = AnsweringMessages(
                             Sub()
@@ -39,9 +40,9 @@ Public Class PageGridTests
             Assert.Contains("greater than allowed maximum (50000)", lMessages(0))
             Assert.Equal(50000, lBrowser.GridSizeX)
             Assert.Equal(3, lBrowser.GridOffsetY)
-            Assert.Equal(816, lBrowser.PageSizeX)
-            Assert.Equal(1056, lBrowser.PageSizeY)
-            Assert.Equal(5, lBrowser.PageOffsetY)
+            Assert.Equal(794, lBrowser.PageSizeX)
+            Assert.Equal(1123, lBrowser.PageSizeY)
+            Assert.Equal(0, lBrowser.PageOffsetY)
         Finally
             lPresets.Rows.Remove(lA4)
             lPresets.Rows.Remove(lLetter)

@@ -4,7 +4,7 @@ Imports dramevel.bi.et.wad.wadconst
 
 Public Class TagDialogTests
 
-    Private Const cDiv As String = "<div id=""d1"" class=""box"" title=""old"" style=""width: 100px; background-color: #ffeecc; border-width: 2px; border-style: solid"">text</div>"
+    Private Const cDiv As String = "<div id=""d1"" class=""box"" title=""old"" align=""right"" style=""width: 100px; background-color: #ffeecc; border-width: 2px; border-style: solid"">text</div>"
 
     <Fact>
     Public Sub EditsADivAndCommitsOnOK()
@@ -21,10 +21,17 @@ Public Class TagDialogTests
                 Dim lAttributes As WADctlAlterAttributes = ShowTab(d, 1).ctlAttributes
                 lAttributes.txtPropertyName.Text = "title"
                 EditGridCell(lAttributes.dtgAttributes, 0, 1, "new")
+                ' Values that the editor shows in a combo keep the grid's edit too.
+                lAttributes.txtPropertyName.Text = "align"
+                EditGridCell(lAttributes.dtgAttributes, 0, 1, "center")
+                lAttributes.txtPropertyName.Text = "className"
+                EditGridCell(lAttributes.dtgAttributes, 0, 1, "lead")
                 d.btnOK.PerformClick()
             End Sub)
         Assert.Equal(DialogResult.OK, lResult)
         Assert.Contains("title=""new""", lDiv.outerHTML)
+        Assert.Contains("align=""center""", lDiv.outerHTML)
+        Assert.Contains("class=""lead""", lDiv.outerHTML)
         Assert.Contains("width: 300px", lDiv.outerHTML)
         Assert.Contains("border-width: 2px", lDiv.outerHTML)
     End Sub

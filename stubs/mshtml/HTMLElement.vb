@@ -41,6 +41,7 @@ Namespace mshtml
                 Case "META" : Return New HTMLMetaElement(iDocument, iNode)
                 Case "IFRAME" : Return New HTMLIFrame(iDocument, iNode)
                 Case "SPAN" : Return New HTMLSpanElement(iDocument, iNode)
+                Case "SCRIPT" : Return New HTMLScriptElement(iDocument, iNode)
                 Case Else : Return New HTMLElement(iDocument, iNode)
             End Select
         End Function

@@ -220,4 +220,22 @@ Namespace mshtml
         End Sub
     End Class
 
+    Public Class HTMLScriptElement
+        Inherits HTMLElement
+        Implements IHTMLScriptElement
+
+        Friend Sub New(ByVal iDocument As HTMLDocument, ByVal iNode As INode)
+            MyBase.New(iDocument, iNode)
+        End Sub
+
+        Public Property text() As String Implements IHTMLScriptElement.text
+            Get
+                Return Node.TextContent
+            End Get
+            Set(ByVal value As String)
+                Node.TextContent = value
+            End Set
+        End Property
+    End Class
+
 End Namespace

@@ -151,6 +151,10 @@ Namespace mshtml
     Public Interface IHTMLSpanElement
     End Interface
 
+    Public Interface IHTMLScriptElement
+        Property text() As String
+    End Interface
+
     Public Interface IHTMLStyleSheet
         ReadOnly Property href() As String
         ReadOnly Property media() As String

@@ -32,8 +32,14 @@ Namespace dramevel.bi.et.wad.ui.Forms
         Public Property UseVisualStyle As Boolean
     End Class
 
+    ''' <summary>An assigned Text counts as an edit, so Value follows it at once, as on .NET.</summary>
     Public Class NumericUpDown
         Inherits System.Windows.Forms.NumericUpDown
+
+        Protected Overrides Sub OnTextChanged(ByVal e As System.EventArgs)
+            UserEdit = True
+            MyBase.OnTextChanged(e)
+        End Sub
     End Class
 
     Public Class TextBox
