@@ -1254,8 +1254,14 @@ Public Class WADHTMLTableManipulate
             Dim lLocation As CellLocation
             Dim lRowNo As Integer
             Dim lRowCount As Integer = NoRows
+            ' The layout is read before any change: a deleted cell would shift a rowspan from
+            ' above into the column.
+            Dim lList As New ArrayList
             For lRowNo = 0 To lRowCount - 1
-                lLocation = GetObjectAt(iColNo, lRowNo)
+                lList.Add(GetObjectAt(iColNo, lRowNo))
+            Next
+            For lRowNo = 0 To lRowCount - 1
+                lLocation = CType(lList(lRowNo), CellLocation)
                 If lLocation.Cell IsNot Nothing Then
                     ' A single cell is deleted. A one-column cell spanning several rows is deleted
                     ' once, and a wider cell is narrowed by one. Both of those then skip the rows
@@ -1298,7 +1304,7 @@ Public Class WADHTMLTableManipulate
 
             ' Nothing is returned for rows past the end. A row that runs out of cells before x
             ' yields a location whose Cell is Nothing.
-            If y > mTable.rows.length Then Return Nothing
+            If y >= mTable.rows.length Then Return Nothing
             For lIndex = 0 To y
                 lRow = CType(mTable.rows.item(lIndex, Reflection.Missing.Value), IHTMLTableRow)
                 lRowEnum = lRow.cells.GetEnumerator
@@ -1310,6 +1316,8 @@ Public Class WADHTMLTableManipulate
                         lKey = lIndex.ToString & "-" & lColumnwalker.ToString
 
                     End While
+                    ' A span from above may carry the walker past x; no cell of this row covers x then.
+                    If lColumnwalker > x Then Exit For
                     If lRowEnum.MoveNext Then
                         lCell = CType(lRowEnum.Current, IHTMLTableCell)
                         If lColumnwalker + lCell.colSpan > x AndAlso _

@@ -115,6 +115,26 @@ Public Class TableTests
         Assert.Equal("a[2,1] b/_ d _", Shape(lTable))
     End Sub
 
+    ''' <summary>p1 spans two columns, s1 two rows.</summary>
+    Private Const cSpans As String = "p0 q0 r0 s0/p1[2,1] r1 s1[1,2]/p2 q2 r2/p3 q3 r3 s3"
+
+    <Fact>
+    Public Sub ModelFindsTheCellLeftOfABlockBelowARowSpan()
+        Dim lModel As New Model(Table(Parse(Grid("a0 b0 c0 d0 e0/a1 b1[1,2] c1 d1 e1/a2 c2[2,3] e2/a3 b3 e3/a4 b4 e4"))))
+
+        Assert.Equal("b3", CType(lModel.GetObjectAt(1, 3).Cell, IHTMLElement).innerText)
+        Assert.Null(lModel.GetObjectAt(0, 5))
+    End Sub
+
+    <Fact>
+    Public Sub ModelDeletesAColumnLeftOfARowSpan()
+        Dim lTable As IHTMLTable = Table(Parse(Grid(cSpans)))
+
+        Call New Model(lTable).DeleteColAt(2)
+
+        Assert.Equal("p0 q0 s0/p1[2,1] s1[1,2]/p2 q2/p3 q3 s3", Shape(lTable))
+    End Sub
+
     <Fact>
     Public Sub MergesAndSplitsTheSelectedCells()
         Dim lDoc As mshtml.HTMLDocument = Parse(Grid("a b c/d e f/g h i"))

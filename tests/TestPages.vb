@@ -25,13 +25,14 @@ Friend Module TestPages
         Return String.Join("/", lRows)
     End Function
 
-    ''' <summary>A table of single cells named by their letters, rows separated by "/".</summary>
+    ''' <summary>A table of cells named by their letters, rows separated by "/", spans written as Shape writes them.</summary>
     Friend Function Grid(ByVal iRows As String) As String
         Dim lHtml As String = "<table id=""t""><tbody>"
         For Each lRow As String In iRows.Split("/"c)
             lHtml &= "<tr>"
             For Each lCell As String In lRow.Split(" "c)
-                lHtml &= "<td id=""" & lCell & """>" & lCell & "</td>"
+                Dim lPart() As String = lCell.Split("["c, ","c, "]"c)
+                lHtml &= "<td id=""" & lPart(0) & """" & If(lPart.Length > 1, " colspan=""" & lPart(1) & """ rowspan=""" & lPart(2) & """", "") & ">" & lPart(0) & "</td>"
             Next
             lHtml &= "</tr>"
         Next
