@@ -192,8 +192,7 @@ Public Class WADHTMLTableManipulate
 #Region "Row Level"
 
     ''' <summary>
-    ''' Deletes through the DOM directly, so rowspans crossing the row are left as they are.
-    ''' HTMLTableModel.DeleteRowAt adjusts them.
+    ''' Deletes through HTMLTableModel.DeleteRowAt, which adjusts the rowspans crossing the row.
     ''' </summary>
     Public Shared Sub DeleteRow(ByVal iNode As IHTMLElement)
         Dim lTable As IHTMLTable = FindTable(iNode)
@@ -204,21 +203,11 @@ Public Class WADHTMLTableManipulate
         ' not inside a row.
         lRowNo = FindRowIndex(iNode, EnumRelativePosition.Below)
         If lRowNo = -1 Then Return
-        lTable.deleteRow(lRowNo)
+        HTMLTableModel.DeleteRow(lTable, lRowNo)
     End Sub
 
     Public Shared Sub InsertRow(ByVal iNode As IHTMLElement, ByVal iRelPos As EnumRelativePosition)
-        Dim lNewRowIndex As Integer
-        Dim lRowCount As Integer
-        Dim lTable As IHTMLTable
-        Log.Trace.Assert(iRelPos = EnumRelativePosition.Above OrElse iRelPos = EnumRelativePosition.Below, "No information provided")
-
-        lTable = FindTable(iNode)
-        If lTable Is Nothing Then Return
-        lNewRowIndex = FindNextRowIndex(iNode, iRelPos)
-        '23.08.2007: Changed following line, used to be Zero which would cause definition of row size due to first column width, what is not useful
-        lRowCount = DetermineColCount(lTable)
-        SharedInsertRowAt(lTable, lNewRowIndex, lRowCount)
+        HTMLTableModel.InsertRow(iNode, iRelPos)
     End Sub
 
 #End Region
@@ -240,8 +229,7 @@ Public Class WADHTMLTableManipulate
 #Region "Column Level"
 
     ''' <summary>
-    ''' lcolNo is the cell's position within its row, which matches the logical column only when no
-    ''' span lies to its left.
+    ''' lcolNo is the cell's logical column.
     ''' </summary>
     Public Shared Sub DeleteColumn(ByVal iNode As IHTMLElement)
         Dim lTable As IHTMLTable = FindTable(iNode)
@@ -254,20 +242,7 @@ Public Class WADHTMLTableManipulate
     End Sub
 
     Public Shared Sub InsertCol(ByVal iNode As IHTMLElement, ByVal iRelPos As EnumRelativePosition)
-        Dim lTable As IHTMLTable
-        Dim lNewColIndex As Integer
-        Dim lCalSpan As Integer
-        Log.Trace.Assert(iRelPos = EnumRelativePosition.ToLeft OrElse iRelPos = EnumRelativePosition.ToRight, "No information provided")
-
-        lTable = FindTable(iNode)
-        If lTable Is Nothing Then Return
-        lNewColIndex = FindNextColIndex(iNode, iRelPos)
-        Dim rowAt As Integer
-        rowAt = FindRowIndex(iNode, iRelPos)
-        ' The width is measured in the row of iNode so that the new column lines up across rows
-        ' whose spans differ.
-        lCalSpan = CalculateCalspan(lTable, rowAt, lNewColIndex)
-        InsertColAt1(lTable, lNewColIndex, lCalSpan)
+        HTMLTableModel.InsertCol(iNode, iRelPos)
     End Sub
 
     ''' <summary>
@@ -832,8 +807,8 @@ Public Class WADHTMLTableManipulate
     End Function
 
     ''' <summary>
-    ''' Uses cellIndex, the position within the row, not the logical column. Outside a cell, ToLeft
-    ''' gives 0 and anything else gives the column count, meaning append.
+    ''' Uses the cell's logical column, and right of it the first column after its span. Outside a
+    ''' cell, ToLeft gives 0 and anything else gives the column count, meaning append.
     ''' </summary>
     Private Shared Function FindNextColIndex(ByVal iNode As IHTMLElement, ByVal iRelpos As EnumRelativePosition) As Integer
         Dim lCell As IHTMLTableCell
@@ -844,13 +819,13 @@ Public Class WADHTMLTableManipulate
             If iRelpos = EnumRelativePosition.ToLeft Then Return 0
             Return DetermineColCount(lTable)
         End If
-        If iRelpos = EnumRelativePosition.ToLeft Then Return lCell.cellIndex
-        Return lCell.cellIndex + 1
+        If iRelpos = EnumRelativePosition.ToLeft Then Return GetStartCell(lTable, lCell).X
+        Return GetStartCell(lTable, lCell).X + lCell.colSpan
     End Function
 
     ''' <summary>
-    ''' Returns the cell's own index for any direction. Outside a cell, ToLeft gives 0 and anything
-    ''' else gives the last column.
+    ''' Returns the cell's logical column for any direction. Outside a cell, ToLeft gives 0 and
+    ''' anything else gives the last column.
     ''' </summary>
     Private Shared Function FindColumnIndex(ByVal iNode As IHTMLElement, ByVal iRelpos As EnumRelativePosition) As Integer
         Dim lCell As IHTMLTableCell
@@ -861,8 +836,8 @@ Public Class WADHTMLTableManipulate
             If iRelpos = EnumRelativePosition.ToLeft Then Return 0
             Return DetermineColCount(lTable) - 1
         End If
-        If iRelpos = EnumRelativePosition.Above Then Return lCell.cellIndex
-        Return lCell.cellIndex
+        If iRelpos = EnumRelativePosition.Above Then Return GetStartCell(lTable, lCell).X
+        Return GetStartCell(lTable, lCell).X
     End Function
 
 #End Region

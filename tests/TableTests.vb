@@ -136,6 +136,23 @@ Public Class TableTests
     End Sub
 
     <Fact>
+    Public Sub RowAndColumnCommandsKeepTheSpans()
+        Dim lDoc As mshtml.HTMLDocument = Parse(Grid(cSpans))
+        Manip.InsertCol(lDoc.getElementById("s3"), Manip.EnumRelativePosition.ToRight)
+        Assert.Equal("p0 q0 r0 s0 _/p1[2,1] r1 s1[1,2] _/p2 q2 r2 _/p3 q3 r3 s3 _", Shape(Table(lDoc)))
+
+        lDoc = Parse(Grid(cSpans))
+        Manip.DeleteColumn(lDoc.getElementById("r1"))
+        Assert.Equal("p0 q0 s0/p1[2,1] s1[1,2]/p2 q2/p3 q3 s3", Shape(Table(lDoc)))
+
+        lDoc = Parse(Grid(cSpans))
+        Manip.InsertRow(lDoc.getElementById("r1"), Manip.EnumRelativePosition.Below)
+        Assert.Equal("p0 q0 r0 s0/p1[2,1] r1 s1[1,3]/_ _ _/p2 q2 r2/p3 q3 r3 s3", Shape(Table(lDoc)))
+        Manip.DeleteRow(lDoc.getElementById("r1"))
+        Assert.Equal("p0 q0 r0 s0/_ _ _ _[1,2]/p2 q2 r2/p3 q3 r3 s3", Shape(Table(lDoc)))
+    End Sub
+
+    <Fact>
     Public Sub MergesAndSplitsTheSelectedCells()
         Dim lDoc As mshtml.HTMLDocument = Parse(Grid("a b c/d e f/g h i"))
         Dim lTable As IHTMLTable = Table(lDoc)
