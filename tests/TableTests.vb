@@ -153,6 +153,16 @@ Public Class TableTests
     End Sub
 
     <Fact>
+    Public Sub TableWidthThatIsNoLengthIsNotAllowed()
+        Dim lTable As IHTMLTable = Table(Parse("<table id=""t"" width=""50%""><tr><td>x</td></tr></table>"))
+        Dim lData As New WADHTMLTableEditData(lTable)
+        lData.fTableWidth.Value = "wide"
+
+        Assert.Equal({"Proposed Table Width 'wide' is not allowed"}, AnsweringMessages(Sub() lData.ApplyData(lTable), "Ok"))
+        Assert.Equal("50%", lTable.width)
+    End Sub
+
+    <Fact>
     Public Sub MergesAndSplitsTheSelectedCells()
         Dim lDoc As mshtml.HTMLDocument = Parse(Grid("a b c/d e f/g h i"))
         Dim lTable As IHTMLTable = Table(lDoc)

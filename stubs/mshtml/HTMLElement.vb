@@ -83,6 +83,13 @@ Namespace mshtml
             End If
         End Sub
 
+        ''' <summary>As IE does, refuses a length that is not empty, auto, or a number with an optional CSS unit or %.</summary>
+        Friend Shared Sub CheckLength(ByVal iValue As Object)
+            If Not Text.RegularExpressions.Regex.IsMatch(Convert.ToString(iValue).Trim, "^(auto|(\d+\.?\d*|\.\d+)(px|pt|pc|in|cm|mm|em|ex|%)?)?$", Text.RegularExpressions.RegexOptions.IgnoreCase) Then
+                Throw New ArgumentException("Invalid length: " & Convert.ToString(iValue), "value")
+            End If
+        End Sub
+
         Friend Function NewCollection(ByVal iQuery As Func(Of IEnumerable(Of INode))) As HTMLElementCollection
             Return New HTMLElementCollection(Owner, iQuery)
         End Function
@@ -384,6 +391,7 @@ Namespace mshtml
                 Return GetValue("width")
             End Get
             Set(ByVal value As Object)
+                HTMLElement.CheckLength(value)
                 SetValue("width", value)
             End Set
         End Property
@@ -393,6 +401,7 @@ Namespace mshtml
                 Return GetValue("height")
             End Get
             Set(ByVal value As Object)
+                HTMLElement.CheckLength(value)
                 SetValue("height", value)
             End Set
         End Property
@@ -420,6 +429,7 @@ Namespace mshtml
                 Return GetValue("borderWidth")
             End Get
             Set(ByVal value As String)
+                HTMLElement.CheckLength(value)
                 SetValue("borderWidth", value)
             End Set
         End Property

@@ -26,6 +26,7 @@ Namespace mshtml
                 Return GetObjectAttr("width")
             End Get
             Set(ByVal value As Object)
+                CheckLength(value)
                 SetAttr("width", value)
             End Set
         End Property
@@ -35,6 +36,7 @@ Namespace mshtml
                 Return GetObjectAttr("height")
             End Get
             Set(ByVal value As Object)
+                CheckLength(value)
                 SetAttr("height", value)
             End Set
         End Property
