@@ -246,37 +246,6 @@ Public Class WADHTMLTableManipulate
     End Sub
 
     ''' <summary>
-    ''' Sums the colSpans of the first iColNo cells in row lRowNo, giving the logical width to the
-    ''' left of the new column. Example: cells with colSpan 2, 1 and 1 with iColNo = 2 give 3.
-    ''' </summary>
-    Private Shared Function CalculateCalspan(ByVal iTableNode As IHTMLTable, ByVal lRowNo As Integer, ByVal iColNo As Integer) As Integer
-        Dim lCalSpan As Integer = 0
-        Dim lRow As IHTMLTableRow
-        Dim it As System.Collections.IEnumerator
-        Dim lColSpan, iActualColNo As Integer
-        Dim iRowCounter As Integer
-        lColSpan = 0
-        iRowCounter = 0
-
-        ' The enumerator is advanced lRowNo + 1 times so that Current is row lRowNo.
-        it = iTableNode.rows.GetEnumerator
-        While iRowCounter <= lRowNo
-            it.MoveNext()
-            iRowCounter = iRowCounter + 1
-        End While
-
-        lRow = CType(it.Current, IHTMLTableRow)
-        iActualColNo = 0
-        While iActualColNo < iColNo
-
-            lColSpan = CType(lRow.cells.item(iActualColNo, Reflection.Missing.Value), IHTMLTableCell).colSpan
-            lCalSpan = lCalSpan + lColSpan
-            iActualColNo = iActualColNo + 1
-        End While
-        Return lCalSpan
-    End Function
-
-    ''' <summary>
     ''' Drops line breaks and every space so that a cell's outerHTML can be found inside the
     ''' selection's HTML regardless of whitespace. Example: "&lt;TD class=a&gt; x&lt;/TD&gt;"
     ''' becomes "&lt;TDclass=a&gt;x&lt;/TD&gt;". Both sides must be condensed the same way before
@@ -736,40 +705,6 @@ Public Class WADHTMLTableManipulate
             'Insert Cell
             Dim lCell As IHTMLTableCell = CType(lRow.insertCell(iColNo), IHTMLTableCell)
         Next
-    End Sub
-
-    ''' <summary>
-    ''' Places the new column by logical width, not by cell index. In each row, cells are counted
-    ''' from the left until their colSpans reach lcolspan. A cell crossing that boundary is widened
-    ''' by one; otherwise a new cell goes in at the index reached. With lcolspan = 2, a row whose
-    ''' first cell has colSpan 3 widens it to 4, and a row of 2, 1 gets a new cell at index 1.
-    ''' lcolspan = 0 puts the new cell first in every row. The passed iColNo is recomputed for every
-    ''' row.
-    ''' </summary>
-    Private Shared Sub InsertColAt1(ByVal iTableNode As IHTMLTable, ByVal iColNo As Integer, Optional ByVal lcolspan As Integer = 0)
-        Dim lRow As IHTMLTableRow
-        Dim i As Integer = -1
-        For Each lRow In iTableNode.rows
-
-            i = i + 1
-            Dim SearchCell As Boolean = True
-            Dim lcount As Integer = 0
-            Dim c As Integer = 0
-            iColNo = 0
-            While lcount < lcolspan
-                c = CType(lRow.cells.item(iColNo, Reflection.Missing.Value), IHTMLTableCell).colSpan
-                lcount = lcount + c
-                iColNo = iColNo + 1
-            End While
-            If lcount > lcolspan Then
-                iColNo = iColNo - 1
-                CType(lRow.cells.item(iColNo, Reflection.Missing.Value), IHTMLTableCell).colSpan = CType(lRow.cells.item(iColNo, Reflection.Missing.Value), IHTMLTableCell).colSpan + 1
-            Else
-                'Insert Cell
-                Dim lCell As IHTMLTableCell = CType(lRow.insertCell(iColNo), IHTMLTableCell)
-            End If
-        Next
-
     End Sub
 
 #End Region
