@@ -153,8 +153,8 @@ Public Class WADHTMLElementBuffer
         End Get
         Set(ByVal Value As Object)
             mTheObject = Value
-            ' Properties load before styles. FillObject empties the STYLE table, and
-            ' TheObjectStylesToDTS then refills it.
+            ' Properties load before styles; TheObjectStylesToDTS empties and refills the STYLE
+            ' table.
             TheObjectPropertiesToDTS()
 
             TheObjectStylesToDTS()
@@ -276,9 +276,7 @@ Public Class WADHTMLElementBuffer
 
 
             myFilter = New System.Reflection.TypeFilter(AddressOf MyInterfaceFilter)
-            ' This also empties STYLE. The TheObject setter refills it right after, but a call
-            ' through TheObjectPropertiesToDTS alone leaves it empty.
-            dtsPropertiesStyles.STYLE.Clear()
+            dtsPropertiesStyles.ELEMENT.Clear()
             ' Must include all non-readonly attributes that are in IHTMLELement
             myType = GetType(mshtml.IHTMLElement)
             For typeIdx = 0 To MSHTMLTypes.Length - 1
@@ -389,7 +387,7 @@ Public Class WADHTMLElementBuffer
             ' Must include all non-readonly attributes that are in IHTML
             myPropertyInfo = myType.GetProperties(System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.SetProperty)
             Console.WriteLine("The number of public properties is {0}.", myPropertyInfo.Length.ToString())
-            Log.Debug.Assert(myPropertyInfo.Length = 0, "No information provided", "")
+            Log.Debug.Assert(myPropertyInfo.Length <> 0, "No information provided", "")
             For loadIdx = 0 To myPropertyInfo.Length - 1
                 myPropertyInfoObj = myPropertyInfo(loadIdx)
                 myTypeString = "(null)"

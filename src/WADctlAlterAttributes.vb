@@ -123,7 +123,7 @@ Friend Class WADctlAlterAttributes
 
                 Try
                     dtvAttributes.RowFilter = lFilter
-
+                    mLastValidFilter = lText
                 Catch SyntaxError As System.Data.SyntaxErrorException
 
                     Message.MsgBox(WADR3Text.WADText("929", "This filter expression has incorrect syntax."), MsgBoxStyle.OkOnly, Nothing)
@@ -147,7 +147,6 @@ Friend Class WADctlAlterAttributes
 
                 End Try
 
-                mLastValidFilter = lText
 
             End If
 

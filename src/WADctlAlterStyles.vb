@@ -81,6 +81,7 @@ Friend Class WADctlAlterStyles
 
             Try 'to set the filter
                 dtvStyles.RowFilter = filterExpression
+                mLastValidFilter = trimmedExpression
             Catch ex As System.Data.SyntaxErrorException ' show message if syntax is invalid
                 Message.MsgBox(WADR3Text.WADText("929", "This filter expression has incorrect syntax."), MsgBoxStyle.OkOnly, Nothing)
             Catch ex As System.Data.EvaluateException
@@ -94,8 +95,6 @@ Friend Class WADctlAlterStyles
                 filterExpression = "PROPERTYNAME LIKE '" & mLastValidFilter & "*'"
                 txtPropName_TextChanged(Nothing, Nothing)
             End Try
-
-            mLastValidFilter = trimmedExpression
         Catch ex As Exception
             Log.Trace.Exception(ex, Nothing)
         End Try

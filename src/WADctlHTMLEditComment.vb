@@ -27,6 +27,6 @@ Friend Class WADctlHTMLEditComment
     End Sub
 
     Private Sub WADctlHTMLEditComment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        txtScriptText.Text = WADR3Text.WADText("911", "This tag cannot be edited")
+        lblVHNotAvailable.Text = WADR3Text.WADText("911", "This tag cannot be edited")
     End Sub
 End Class

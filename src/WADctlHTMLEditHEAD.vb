@@ -56,11 +56,13 @@ Public Class WADctlHTMLEditHead
     End Function
 
     ''' <summary>
-    ''' Replaces any pending edits with fresh data read from the head element.
+    ''' Replaces any pending edits with fresh data read from the head element; a control that
+    ''' has already loaded shows the new data at once.
     ''' </summary>
     Public Sub ResetTag(ByRef iBuffer As WADHTMLElementBuffer, ByVal isInsertion As Boolean) Implements IWADHTMLElementManipulator.ResetTag
         mBuffer = iBuffer
         Me.fTED = New WADHTMLHeadEditData(CType(mBuffer.HTMLElement, mshtml.IHTMLHeadElement))
+        If Created Then WADctlEditTable_Load(Me, EventArgs.Empty)
     End Sub
 
     Private Sub dtgStyleSheets_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles dtgStyleSheets.Resize

@@ -11,7 +11,7 @@ Public Class WADctlHTMLEditSpan
 	''' gets the element's tag name.
 	''' </summary>
 	Public Sub ResetTag(ByRef iBuffer As WADHTMLElementBuffer, ByVal isInsertion As Boolean) Implements IWADHTMLElementManipulator.ResetTag
-        txtID.BindProperty("id", EnumWADDTSTableType.Styles, iBuffer)
+        txtID.BindProperty("id", EnumWADDTSTableType.Elements, iBuffer)
         cmbClassName.BindProperty("className", EnumWADDTSTableType.Elements, iBuffer, iBuffer.HTMLElement.tagName)
 	End Sub
 

@@ -184,12 +184,12 @@ Public Class WADctlWADHTMLControl
 
 
         If eargs.fontName <> String.Empty Then
-            ' A name is added to both lists when it differs from the current combo text; only the
-            ' text is compared, not the existing items.
+            ' A name is added to both lists when it differs from the current combo text and is
+            ' not listed yet.
             If cmbArial.Text <> eargs.fontName Then
 
-                cmbArial.Items.Add(eargs.fontName)
-                mnuHTMLTextFont.ChoiceList.Add(eargs.fontName)
+                If Not cmbArial.Items.Contains(eargs.fontName) Then cmbArial.Items.Add(eargs.fontName)
+                If Not mnuHTMLTextFont.ChoiceList.Contains(eargs.fontName) Then mnuHTMLTextFont.ChoiceList.Add(eargs.fontName)
                 mnuHTMLTextFont.Text = eargs.fontName
                 mnuHTMLTextFont.TextBoxValue = eargs.fontName
                 cmbArial.Text = eargs.fontName
@@ -614,9 +614,9 @@ Public Class WADctlWADHTMLControl
     End Sub
 
     Private Function ColorToString(ByVal iColor As Color) As String
-        ' Writes the bytes in blue, green, red order, the same order as the packed event values.
-        ' Example: a Color with R=255, G=0, B=0 yields "#0000FF".
-        Return "#" & iColor.B.ToString("X2") & iColor.G.ToString("X2") & iColor.R.ToString("X2")
+        ' Writes the bytes in HTML's red, green, blue order.
+        ' Example: a Color with R=255, G=0, B=0 yields "#FF0000".
+        Return "#" & iColor.R.ToString("X2") & iColor.G.ToString("X2") & iColor.B.ToString("X2")
     End Function
 
     Public Sub ToggleCustomContextMenuActive()

@@ -371,12 +371,10 @@ Public Class WADdlgHTMLTagHost
 
 #Region "Tree view Functions"
     Private Sub rbnSiblings_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSiblings.CheckedChanged
-        ' Programmatic changes during a fill are ignored. Only checking the box refills;
-        ' unchecking leaves the current view until the next fill.
+        ' Programmatic changes during a fill are ignored. Checking the box shows the siblings,
+        ' unchecking it the children.
         If mFillingTree = False Then
-            If chkSiblings.Checked = True Then
-                FillTreeView()
-            End If
+            FillTreeView()
         End If
     End Sub
 

@@ -120,6 +120,25 @@ Public Class CustomEditorTests
     End Sub
 
     <Fact>
+    Public Sub HeadEditorResetForAnotherHeadShowsAndWritesThatHead()
+        Dim lFirst As IHTMLElement = CType(mshtml.HTMLDocument.Parse(cHead).documentElement.children, IHTMLElementCollection).item(0)
+        Dim lSecond As IHTMLElement = CType(mshtml.HTMLDocument.Parse("<html><head><title>Other</title></head><body></body></html>").documentElement.children, IHTMLElementCollection).item(0)
+        Using lForm As New Form
+            Dim lEditor As New WADctlHTMLEditHead()
+            lEditor.ResetTag(New WADHTMLElementBuffer(lFirst), False)
+            lForm.Controls.Add(lEditor)
+            lForm.Show()
+            lEditor.ResetTag(New WADHTMLElementBuffer(lSecond), False)
+            Assert.Equal("Other", lEditor.txtTitle.Text)
+            Assert.Equal(0, lEditor.dtgStyleSheets.BindingContext(lEditor.dtgStyleSheets.DataSource).Count)
+            lEditor.txtTitle.Text = "New"
+            lEditor.CommitTagChanges(False)
+        End Using
+        Assert.Contains("<TITLE>New</TITLE>", lSecond.outerHTML)
+        Assert.Contains("<TITLE>Old</TITLE>", lFirst.outerHTML)
+    End Sub
+
+    <Fact>
     Public Sub PictureEditorShowsAndWritesTheImageAttributes()
         Dim lRepository As String = Path.Combine(Path.GetTempPath, "wadmime")
         Directory.CreateDirectory(Path.Combine(lRepository, "sap/bw/mime"))

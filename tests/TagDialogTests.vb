@@ -129,6 +129,7 @@ Public Class TagDialogTests
                 Dim lCombo As ComboBox = FindType(Of WADctlHTMLEditSpan)(d).cmbClassName
                 Assert.Equal({"big", "red", "small"}, CType(lCombo.DataSource, String()))
                 Assert.Equal("red", lCombo.Text)
+                Assert.Equal("s", FindType(Of WADctlHTMLEditSpan)(d).txtID.Text)
                 lCombo.SelectedItem = "big"
                 d.btnOK.PerformClick()
             End Sub)
@@ -162,7 +163,7 @@ Public Class TagDialogTests
         Assert.Equal("!", lComment.tagName)
         EditInDialog(lComment,
             Sub(d)
-                Assert.Equal("This tag cannot be edited", FindType(Of WADctlHTMLEditComment)(d).txtScriptText.Text)
+                Assert.Equal("This tag cannot be edited", FindType(Of WADctlHTMLEditComment)(d).lblVHNotAvailable.Text)
                 d.btnCancel.PerformClick()
             End Sub)
         EditInDialog(lDoc.getElementById("bw"),
