@@ -10,6 +10,7 @@ Partial Class WADctlTableSize
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If
+            sTimer.Dispose()
         End If
         MyBase.Dispose(disposing)
     End Sub

@@ -11,8 +11,8 @@ Public Class WADctlTableSize
     Private mPoints As PointF()
     Private mFormat As StringFormat = New StringFormat(StringFormatFlags.NoWrap)
     Private mFont As Font
-    Private mBrushFilled As SolidBrush = Brushes.BlueViolet
-    Private mBrushHeader As SolidBrush = Brushes.Gold
+    Private mBrushFilled As New SolidBrush(Color.BlueViolet)
+    Private mBrushHeader As New SolidBrush(Color.Gold)
     Private mLineColor As Color = Color.MidnightBlue
     Private mInitialized As Boolean = False
     Private Const cMAXCOLS As Integer = 100
@@ -174,7 +174,7 @@ Public Class WADctlTableSize
         pnlSizeContent.Refresh()
     End Sub
 
-    Private WithEvents sTimer As New System.Timers.Timer(1000)
+    Private WithEvents sTimer As New System.Timers.Timer(1000) With {.SynchronizingObject = Me}
     Public Sub StartTimer(ByVal iControl As TrackBar)
         sTimer.Start()
     End Sub

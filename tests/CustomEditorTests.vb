@@ -75,6 +75,34 @@ Public Class CustomEditorTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TableSizeLeavesTheStockBrushesAlone()
+        Using New WADctlTableSize
+            Assert.Equal({Color.BlueViolet.ToArgb, Color.Gold.ToArgb}, {CType(Brushes.BlueViolet, SolidBrush).Color.ToArgb, CType(Brushes.Gold, SolidBrush).Color.ToArgb})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TableSizeSlidersFollowTheirRangeOnTheWindowThread()
+        Using lForm As New Form
+            Dim lSize As New WADctlTableSize
+            lForm.Controls.Add(lSize)
+            ShowModal(lForm,
+                Sub()
+                    lSize.Rows = 20
+                    ' Three rows: the thumb sits in the top quarter of the 30-row range.
+                    lSize.trbRows.Value = 28
+                    Dim lThread As Integer = 0
+                    AddHandler lSize.trbRows.ValueChanged, Sub() lThread = Threading.Thread.CurrentThread.ManagedThreadId
+                    lSize.trbCols.Value = lSize.trbCols.Maximum
+                    WaitFor(Function() lThread <> 0, 5000)
+                    Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, lThread)
+                    Assert.Equal({15, 13, 20}, {lSize.trbRows.Maximum, lSize.trbRows.Value, lSize.trbCols.Maximum})
+                    lForm.Close()
+                End Sub)
+        End Using
+    End Sub
+
     Private Const cHead As String = "<html><head><title>Old</title><link rel=""stylesheet"" href=""a.css"" media=""screen"">" &
         "<link rel=""stylesheet"" href=""b.css""><link rel=""stylesheet"" href=""c.css""></head><body></body></html>"
 
