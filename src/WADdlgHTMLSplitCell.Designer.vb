@@ -21,6 +21,7 @@ Partial Class WADdlgHTMLSplitCell
 			If Not components Is Nothing Then
 				components.Dispose()
 			End If
+			sTimer.Dispose()
 		End If
 		MyBase.Dispose(Disposing)
 	End Sub

@@ -15,7 +15,7 @@ Friend Class WADdlgHTMLSplitCell
     Private mFormat As New System.Drawing.StringFormat(Drawing.StringFormatFlags.NoWrap)
     Private mFont As System.Drawing.Font
     Private mBrushFilled As System.Drawing.SolidBrush = CType(Brushes.Orange, System.Drawing.SolidBrush)
-    Private WithEvents sTimer As New System.Timers.Timer(1000)
+    Private WithEvents sTimer As New System.Timers.Timer(1000) With {.SynchronizingObject = Me}
 
 
     Public Sub New()
@@ -73,8 +73,10 @@ Friend Class WADdlgHTMLSplitCell
             e.Graphics.FillRectangle(mBrushFilled, New System.Drawing.RectangleF(0, 0, mPoints(2).X, mPoints(2).Y))
         End If
 
-        e.Graphics.DrawLines(New Pen(Drawing.Color.Blue, 2), mPoints)
-        mFont = New Drawing.Font(GlobalConst.Fonts.StandardFontFamily, 32, Drawing.FontStyle.Bold)
+        Using lPen As New Pen(Drawing.Color.Blue, 2)
+            e.Graphics.DrawLines(lPen, mPoints)
+        End Using
+        If mFont Is Nothing Then mFont = New Drawing.Font(GlobalConst.Fonts.StandardFontFamily, 32, Drawing.FontStyle.Bold)
         mFormat.Alignment = Drawing.StringAlignment.Center
         mFormat.LineAlignment = Drawing.StringAlignment.Center
         e.Graphics.DrawString(mRows.ToString + "x" + mCols.ToString, mFont, Brushes.Black, Panel1.Width \ 2, Panel1.Height \ 2, mFormat)

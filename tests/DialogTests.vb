@@ -65,6 +65,21 @@ Public Class DialogTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SplitCellRowSliderAtItsEndGrowsOnTheWindowThread()
+        Using lDialog As New WADdlgHTMLSplitCell With {.Rows = 8, .Cols = 3}
+            ShowModal(lDialog,
+                Sub()
+                    Dim lThread As Integer = 0
+                    AddHandler lDialog.trbRows.ValueChanged, Sub() lThread = Threading.Thread.CurrentThread.ManagedThreadId
+                    WaitFor(Function() lThread <> 0, 5000)
+                    Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, lThread)
+                    Assert.Equal({16, 9, 8}, {lDialog.trbRows.Maximum, lDialog.trbRows.Value, lDialog.Rows})
+                    lDialog.btnCancel.PerformClick()
+                End Sub)
+        End Using
+    End Sub
+
     Private Shared Function EditPacked(ByVal iElement As IHTMLElement, ByVal iSteps As Action(Of WADdlgHTMLAlterPackedString)) As DialogResult
         Using lDialog As New WADdlgHTMLAlterPackedString
             lDialog.TheObject = iElement
