@@ -35,6 +35,7 @@ Friend Class WADdlgHTMLAlterPackedString
         Me.txtPacked.Text = ""
         Me.txtPacked.Enabled = True
         Me.txtHTML.Enabled = True
+        Me.btnUpdate.Enabled = True
 
         Try
             Me.txtHTML.Text = TheObject.outerHTML
@@ -44,10 +45,11 @@ Friend Class WADdlgHTMLAlterPackedString
             Dim PackedString As String = HTMLDOMServices.GetAttributeSafeString(TheObject, cSAPBWPACK, Nothing)
             Me.txtPacked.Text = EscapingServices.DecStringUTF7(PackedString)
         Catch ex As Exception
-            ' Any failure in reading leaves both boxes disabled and puts the error note in the
-            ' title.
+            ' Any failure in reading leaves both boxes and the update button disabled and puts
+            ' the error note in the title.
             Me.txtPacked.Enabled = False
             Me.txtHTML.Enabled = False
+            Me.btnUpdate.Enabled = False
             Me.Text = "Error on Access "
         End Try
     End Sub

@@ -102,13 +102,16 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub PackedAttributeDialogDisablesItsBoxesOnAnElementWithoutOne()
-        EditPacked(Parse("<span id=""s"">v</span>").getElementById("s"),
+    Public Sub PackedAttributeDialogDisablesItsBoxesAndWritesNothingOnAnElementWithoutOne()
+        Dim lSpan As IHTMLElement = Parse("<span id=""s"">v</span>").getElementById("s")
+        EditPacked(lSpan,
             Sub(d)
                 Assert.Equal({False, False}, {d.txtHTML.Enabled, d.txtPacked.Enabled})
                 Assert.Equal("Error on Access ", d.Text)
+                d.btnUpdate.PerformClick()
                 d.btnQuit.PerformClick()
             End Sub)
+        Assert.Null(lSpan.getAttribute("SAPBWPACK"))
     End Sub
 
     Private Shared Sub EditColumnPattern(ByVal iSteps As Action(Of FormTestColEdit))
