@@ -22,6 +22,11 @@ Friend Class WADdlgHTMLMaintainTableStyles
         mDTS.TABLESTYLES.RejectChanges()
     End Sub
 
+    Private Sub WADdlgHTMLMaintainTableStyles_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        ' The close box dismisses the dialog as Cancel does.
+        If Me.DialogResult <> System.Windows.Forms.DialogResult.OK Then mDTS.TABLESTYLES.RejectChanges()
+    End Sub
+
     Private Sub WADfrmHTMLMaintainTableStyles_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Rebinds the grid from the designer's dataset to the configuration's table styles.
         DTS = WADHTMLEditingConfiguration.DefInstance.DataSetTableStyles

@@ -57,6 +57,14 @@ Public Class CustomEditorTests
                                    End Sub)
             End Using
             Assert.Equal("Plain", lRow.STYLENAME)
+            Using lDialog As New WADdlgHTMLMaintainTableStyles
+                ' Closed with the window's close box.
+                ShowModal(lDialog, Sub()
+                                       EditGridCell(lDialog.dtgTableStyles, lIndex, 0, "Dropped")
+                                       lDialog.Close()
+                                   End Sub)
+            End Using
+            Assert.Equal("Plain", lRow.STYLENAME)
             Dim lFile As String = dramevel.bi.et.common.BExFileServices.ResolveFilename(dramevel.bi.et.wad.wadconst.Resources.DTSTableStylesUSER)
             File.Delete(lFile)
             Using lDialog As New WADdlgHTMLMaintainTableStyles
