@@ -140,10 +140,11 @@ Public Class frmPageGridSettings
                     Dim TrueFalseDataRowView As DataRowView
                     For Each o As Object In Me.cmbPageSizes.Items
                         TrueFalseDataRowView = o
-                        If CType(TrueFalseDataRowView.Row, DTSTableStyles.PAGESIZESRow).WIDTH = TableStyleRow.WIDTH AndAlso _
-                           CType(TrueFalseDataRowView.Row, DTSTableStyles.PAGESIZESRow).HEIGHT = TableStyleRow.HEIGHT AndAlso _
-                           CType(TrueFalseDataRowView.Row, DTSTableStyles.PAGESIZESRow).OFFSETX = TableStyleRow.OFFSETX AndAlso _
-                           CType(TrueFalseDataRowView.Row, DTSTableStyles.PAGESIZESRow).OFFSETY = TableStyleRow.OFFSETY Then
+                        ' Read untyped, so an item with a null column differs instead of throwing.
+                        If TrueFalseDataRowView("WIDTH").Equals(TableStyleRow.WIDTH) AndAlso _
+                           TrueFalseDataRowView("HEIGHT").Equals(TableStyleRow.HEIGHT) AndAlso _
+                           TrueFalseDataRowView("OFFSETX").Equals(TableStyleRow.OFFSETX) AndAlso _
+                           TrueFalseDataRowView("OFFSETY").Equals(TableStyleRow.OFFSETY) Then
                             ' Setting SelectedIndex raises SelectedIndexChanged, which writes the
                             ' same preset values back, so the fields stay unchanged.
                             Me.cmbPageSizes.SelectedIndex = index

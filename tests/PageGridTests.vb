@@ -49,4 +49,23 @@ Public Class PageGridTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub APresetWithANullColumnBeforeTheMatchingOneIsPassedOver()
+        Dim lPresets As DTSTableStyles.PAGESIZESDataTable = WADHTMLEditingConfiguration.DefInstance.DataSetTableStyles.PAGESIZES
+        Dim lCustom As DataRow = lPresets.Rows.Add("Test Custom", DBNull.Value, 600, 0, 0)
+        Dim lLetter As DataRow = lPresets.Rows.Add("Test Letter", 816, 1056, 5, 5)
+        Try
+            Using lDialog As New frmPageGridSettings
+                lDialog.WebBrowser = New AxSAPWADMXHTML.AxCWADMXBrowser2 With {.PageSizeX = 816, .PageSizeY = 1056, .PageOffsetX = 5, .PageOffsetY = 5}
+                ShowModal(lDialog, Sub()
+                                       Assert.Equal("Test Letter", lDialog.cmbPageSizes.Text)
+                                       lDialog.btnCancel.PerformClick()
+                                   End Sub)
+            End Using
+        Finally
+            lPresets.Rows.Remove(lCustom)
+            lPresets.Rows.Remove(lLetter)
+        End Try
+    End Sub
+
 End Class
