@@ -57,6 +57,14 @@ Public Class CustomEditorTests
                                    End Sub)
             End Using
             Assert.Equal("Plain", lRow.STYLENAME)
+            Using lDialog As New WADdlgHTMLMaintainTableStyles
+                ' Closed with the window's close box.
+                ShowModal(lDialog, Sub()
+                                       EditGridCell(lDialog.dtgTableStyles, lIndex, 0, "Dropped")
+                                       lDialog.Close()
+                                   End Sub)
+            End Using
+            Assert.Equal("Plain", lRow.STYLENAME)
             Dim lFile As String = dramevel.bi.et.common.BExFileServices.ResolveFilename(dramevel.bi.et.wad.wadconst.Resources.DTSTableStylesUSER)
             File.Delete(lFile)
             Using lDialog As New WADdlgHTMLMaintainTableStyles
@@ -73,6 +81,34 @@ Public Class CustomEditorTests
             lRow.Delete()
             lStyles.AcceptChanges()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub TableSizeLeavesTheStockBrushesAlone()
+        Using New WADctlTableSize
+            Assert.Equal({Color.BlueViolet.ToArgb, Color.Gold.ToArgb}, {CType(Brushes.BlueViolet, SolidBrush).Color.ToArgb, CType(Brushes.Gold, SolidBrush).Color.ToArgb})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TableSizeSlidersFollowTheirRangeOnTheWindowThread()
+        Using lForm As New Form
+            Dim lSize As New WADctlTableSize
+            lForm.Controls.Add(lSize)
+            ShowModal(lForm,
+                Sub()
+                    lSize.Rows = 20
+                    ' Three rows: the thumb sits in the top quarter of the 30-row range.
+                    lSize.trbRows.Value = 28
+                    Dim lThread As Integer = 0
+                    AddHandler lSize.trbRows.ValueChanged, Sub() lThread = Threading.Thread.CurrentThread.ManagedThreadId
+                    lSize.trbCols.Value = lSize.trbCols.Maximum
+                    WaitFor(Function() lThread <> 0, 5000)
+                    Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, lThread)
+                    Assert.Equal({15, 13, 20}, {lSize.trbRows.Maximum, lSize.trbRows.Value, lSize.trbCols.Maximum})
+                    lForm.Close()
+                End Sub)
+        End Using
     End Sub
 
     Private Const cHead As String = "<html><head><title>Old</title><link rel=""stylesheet"" href=""a.css"" media=""screen"">" &
