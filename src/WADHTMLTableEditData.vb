@@ -195,82 +195,89 @@ Friend Class WADHTMLTableEditData
 
             mTokenList.Clear()
 
-            While lV1.Length > 0 And lm.Success
-                ' first we have to extract the <> part
-                Dim lRest As String
-                lValue2 = lm.Groups(1).Value
-                lRest = lV1.Substring(lm.Length)
-                Dim lToken As WidthToken = New WidthToken
+            Try
+                While lV1.Length > 0 And lm.Success
+                    ' first we have to extract the <> part
+                    Dim lRest As String
+                    lValue2 = lm.Groups(1).Value
+                    lRest = lV1.Substring(lm.Length)
+                    Dim lToken As WidthToken = New WidthToken
 
-                '  <..>
-                lm = Regex.Match(lValue2, "(<(\d+)([+]?)(-(\d+))?>)")
+                    '  <..>
+                    lm = Regex.Match(lValue2, "(<(\d+)([+]?)(-(\d+))?>)")
 
-                If lm.Success Then
-                    lToken.fFrom = Integer.Parse(lm.Groups(2).Value)
-                    lToken.TKType = WidthToken.EnumTokenType.SingleCol
-                    If lm.Groups(3).Value = "+" Then
-                        lToken.TKType = WidthToken.EnumTokenType.VarRange
-                    ElseIf lm.Groups(4).Value.Length > 0 Then
-                        lToken.fTo = Integer.Parse(lm.Groups(5).Value)
-                        lToken.TKType = WidthToken.EnumTokenType.Range
-                    End If
-
-                    lValue2 = lValue2.Substring(lm.Length)
-                Else
-                    lToken.TKType = WidthToken.EnumTokenType.SingleCol
-                    ' A token without <..> takes the column after the highest one seen so far,
-                    ' so "20%;30%" covers columns 1 and 2.
-                    i += 1
-                    lToken.fFrom = i
-                End If
-                ' i tracks the highest column covered so far. For a + range only fFrom counts.
-                i = Math.Max(lToken.fTo, i)
-                i = Math.Max(lToken.fFrom, i)
-
-                '50%
-
-                lm = Regex.Match(lValue2, "(\d+)%")
-                If lm.Success Then
-                    lToken.WidthInt = Integer.Parse(lm.Groups(1).Value)
-                    lToken.Width = lm.Value
-                    lToken.WidthType = WidthToken.EnumWidthType.Percent
-                Else
-                    lm = Regex.Match(lValue2, "(\d+)px")
                     If lm.Success Then
-                        lToken.Width = lm.Value
-                        lToken.WidthInt = Integer.Parse(lm.Groups(1).Value)
-                        lToken.WidthType = WidthToken.EnumWidthType.Pixel
-                        ' *
+                        lToken.fFrom = Integer.Parse(lm.Groups(2).Value)
+                        lToken.TKType = WidthToken.EnumTokenType.SingleCol
+                        If lm.Groups(3).Value = "+" Then
+                            lToken.TKType = WidthToken.EnumTokenType.VarRange
+                        ElseIf lm.Groups(4).Value.Length > 0 Then
+                            lToken.fTo = Integer.Parse(lm.Groups(5).Value)
+                            lToken.TKType = WidthToken.EnumTokenType.Range
+                        End If
 
+                        lValue2 = lValue2.Substring(lm.Length)
                     Else
-                        lm = Regex.Match(lValue2, "(\d+)\*")
+                        lToken.TKType = WidthToken.EnumTokenType.SingleCol
+                        ' A token without <..> takes the column after the highest one seen so far,
+                        ' so "20%;30%" covers columns 1 and 2.
+                        i += 1
+                        lToken.fFrom = i
+                    End If
+                    ' i tracks the highest column covered so far. For a + range only fFrom counts.
+                    i = Math.Max(lToken.fTo, i)
+                    i = Math.Max(lToken.fFrom, i)
+
+                    '50%
+
+                    lm = Regex.Match(lValue2, "(\d+)%")
+                    If lm.Success Then
+                        lToken.WidthInt = Integer.Parse(lm.Groups(1).Value)
+                        lToken.Width = lm.Value
+                        lToken.WidthType = WidthToken.EnumWidthType.Percent
+                    Else
+                        lm = Regex.Match(lValue2, "(\d+)px")
                         If lm.Success Then
                             lToken.Width = lm.Value
                             lToken.WidthInt = Integer.Parse(lm.Groups(1).Value)
-                            lToken.WidthType = WidthToken.EnumWidthType.Star
-                        Else
-                            lm = Regex.Match(lValue2, "(\d+).*")
-                            If lm.Success Then
-                                lToken.Width = lValue2
-                                lToken.WidthType = WidthToken.EnumWidthType.otherUnit
-                            Else
-                                ' The error position is the length of text consumed before the
-                                ' failing token.
-                                mErrorPos = Value.Length - lV1.Length
-                                mErrorMessage = Value.Substring(0, mErrorPos) & "??? Parse Error!"
+                            lToken.WidthType = WidthToken.EnumWidthType.Pixel
+                            ' *
 
-                                Return
+                        Else
+                            lm = Regex.Match(lValue2, "(\d+)\*")
+                            If lm.Success Then
+                                lToken.Width = lm.Value
+                                lToken.WidthInt = Integer.Parse(lm.Groups(1).Value)
+                                lToken.WidthType = WidthToken.EnumWidthType.Star
+                            Else
+                                lm = Regex.Match(lValue2, "(\d+).*")
+                                If lm.Success Then
+                                    lToken.Width = lValue2
+                                    lToken.WidthType = WidthToken.EnumWidthType.otherUnit
+                                Else
+                                    ' The error position is the length of text consumed before the
+                                    ' failing token.
+                                    mErrorPos = Value.Length - lV1.Length
+                                    mErrorMessage = Value.Substring(0, mErrorPos) & "??? Parse Error!"
+
+                                    Return
+
+                                End If
 
                             End If
-
                         End If
                     End If
-                End If
 
-                mTokenList.Add(lToken)
-                lV1 = lRest
-                lm = Regex.Match(lV1, cpatToken)
-            End While
+                    mTokenList.Add(lToken)
+                    lV1 = lRest
+                    lm = Regex.Match(lV1, cpatToken)
+                End While
+            Catch ex As OverflowException
+                ' A number too long for an Integer is a parse error at its token.
+                mErrorPos = Value.Length - lV1.Length
+                mErrorMessage = Value.Substring(0, mErrorPos) & "??? Parse Error!"
+                Return
+            End Try
 
 
             If lV1.Length > 0 Then

@@ -124,6 +124,7 @@ Public Class DialogTests
                 Assert.Equal("Main:<1>20%<2-3>100px<4+>1*", f.txtNiceString.Text)
                 Assert.Equal(Color.Black, f.cmbEntries.ForeColor)
                 Assert.Equal("Main:<1>20%;<HERE>??? Parse Error!", Validate(f, "Main:<1>20%;abc"))
+                Assert.Equal("20%;<HERE>??? Parse Error!", Validate(f, "20%;<99999999999>10%"))
                 Assert.Equal(Color.Red, f.cmbEntries.ForeColor)
             End Sub)
     End Sub
