@@ -364,10 +364,14 @@ Friend Class WADHTMLTableEditData
             Get
                 Dim ColCount, RestCounter As Integer
                 Dim lReturn As ArrayList = New ArrayList
-                ' Columns left for the + range: the column count minus the other tokens. For
-                ' example, "20%;<2+>1*;<5>50px" with 5 columns gives 3, producing 20%, 1*, 1*,
-                ' 1*, 50px.
-                RestCounter = iNoCols - mTokenList.Count + 1
+                ' Columns left for the + range: the column count minus the columns the other
+                ' tokens cover. For example, "20%;<2+>1*;<5>50px" with 5 columns gives 3,
+                ' producing 20%, 1*, 1*, 1*, 50px.
+                ' The + range itself counts one column below, hence the + 1.
+                RestCounter = iNoCols + 1
+                For Each lToken As WidthToken In mTokenList
+                    RestCounter -= lToken.UpperBound(0) - lToken.LowerBound(0) + 1
+                Next
                 Dim Token2 As WidthToken
                 Dim Count As Integer = 0
                 For ColCount = 0 To iNoCols - 1

@@ -150,6 +150,7 @@ Public Class DialogTests
                 Assert.Equal(";1:20%;2:3em;3:3em;4:3em", Validate(f, "20%;3em", 4))
                 Assert.Equal("<1>20%<2>3em", f.txtNiceString.Text)
                 Assert.Equal(";1:20%;2:1*;3:1*;4:1*;5:50px", Validate(f, "20%;<2+>1*;<5>50px", 5))
+                Assert.Equal(";1:10%;2:10%;3:1*;4:1*;5:1*;6:50px", Validate(f, "<1-2>10%;<3+>1*;<6>50px", 6))
             End Sub)
     End Sub
 
