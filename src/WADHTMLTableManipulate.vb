@@ -1057,8 +1057,8 @@ Public Class WADHTMLTableManipulate
                             lKey = lRowIndex.ToString & "-" & lColIndex.ToString
                         End While
                         lColIndex += (lCell.colSpan - 1)
-                        For lInsertedRowIndex = lRowIndex + 1 To lCell.rowSpan - 2
-                            lValue = lInsertedRowIndex.ToString & "-" & lColIndex.ToString
+                        For lInsertedRowIndex = lRowIndex + 1 To lRowIndex + lCell.rowSpan - 1
+                            lValue = lInsertedRowIndex.ToString & "-" & (lColIndex - lCell.colSpan + 1).ToString
                             lHash.Add(lValue, lCell.colSpan)
                         Next
                     Next
