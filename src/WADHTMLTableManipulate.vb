@@ -1129,6 +1129,7 @@ Public Class WADHTMLTableManipulate
                 If lLocation.Cell IsNot Nothing AndAlso _
                    lLocation.starty = lLocation.y AndAlso _
                    lLocation.Cell.rowSpan > 1 AndAlso _
+                   iRowNo + 1 < NoRows AndAlso _
                    lLocation.startx = lLocation.x Then
                     lNewLocation = GetObjectAt(lColNo, iRowNo + 1)
                     lNewCell = CType(lNewLocation.Row().insertCell(lNewLocation.CellsToLeft), IHTMLTableCell)

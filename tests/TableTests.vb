@@ -84,6 +84,10 @@ Public Class TableTests
 
         Assert.Equal("c _[1,2]/d", Shape(lTable))
         Assert.Equal(2, lModel.NoColumns)
+
+        lTable = Table(Parse(Grid("a b/c d[1,2]")))
+        Call New Model(lTable).DeleteRowAt(1)
+        Assert.Equal("a b", Shape(lTable))
     End Sub
 
     <Fact>
