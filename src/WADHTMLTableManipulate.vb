@@ -1385,7 +1385,8 @@ Public Class WADHTMLTableManipulate
             ' Example: an anchor at (1, 0) with colSpan 2 and rowSpan 2 gives lexe = 2 and leye =
             ' 1, and new cells appear at (2, 0), (1, 1) and (2, 1).
             Dim lexe As Integer = ixs + lCellLocation.Cell.colSpan - 1
-            Dim leye As Integer = iys + lCellLocation.Cell.rowSpan - 1
+            ' A rowSpan running past the table's last row splits only into the rows there are.
+            Dim leye As Integer = Math.Min(iys + lCellLocation.Cell.rowSpan, NoRows) - 1
             ' The spans are reset before any insert. Otherwise GetObjectAt would still report the
             ' freed positions as covered, and InsertCellAt could not place cells there.
             Dim lNewCellLocation As CellLocation

@@ -64,6 +64,10 @@ Public Class TableTests
 
         lModel.UnMergeCell(0, 0)
         Assert.Equal("a _ c/_ _ f/g h i", Shape(lTable))
+
+        lTable = Table(Parse(Grid("a b/c d[1,2]")))
+        Call New Model(lTable).UnMergeCell(1, 1)
+        Assert.Equal("a b/c d", Shape(lTable))
     End Sub
 
     <Fact>
