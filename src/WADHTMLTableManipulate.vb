@@ -1057,8 +1057,8 @@ Public Class WADHTMLTableManipulate
                             lKey = lRowIndex.ToString & "-" & lColIndex.ToString
                         End While
                         lColIndex += (lCell.colSpan - 1)
-                        For lInsertedRowIndex = lRowIndex + 1 To lCell.rowSpan - 2
-                            lValue = lInsertedRowIndex.ToString & "-" & lColIndex.ToString
+                        For lInsertedRowIndex = lRowIndex + 1 To lRowIndex + lCell.rowSpan - 1
+                            lValue = lInsertedRowIndex.ToString & "-" & (lColIndex - lCell.colSpan + 1).ToString
                             lHash.Add(lValue, lCell.colSpan)
                         Next
                     Next
@@ -1129,6 +1129,7 @@ Public Class WADHTMLTableManipulate
                 If lLocation.Cell IsNot Nothing AndAlso _
                    lLocation.starty = lLocation.y AndAlso _
                    lLocation.Cell.rowSpan > 1 AndAlso _
+                   iRowNo + 1 < NoRows AndAlso _
                    lLocation.startx = lLocation.x Then
                     lNewLocation = GetObjectAt(lColNo, iRowNo + 1)
                     lNewCell = CType(lNewLocation.Row().insertCell(lNewLocation.CellsToLeft), IHTMLTableCell)
@@ -1384,7 +1385,8 @@ Public Class WADHTMLTableManipulate
             ' Example: an anchor at (1, 0) with colSpan 2 and rowSpan 2 gives lexe = 2 and leye =
             ' 1, and new cells appear at (2, 0), (1, 1) and (2, 1).
             Dim lexe As Integer = ixs + lCellLocation.Cell.colSpan - 1
-            Dim leye As Integer = iys + lCellLocation.Cell.rowSpan - 1
+            ' A rowSpan running past the table's last row splits only into the rows there are.
+            Dim leye As Integer = Math.Min(iys + lCellLocation.Cell.rowSpan, NoRows) - 1
             ' The spans are reset before any insert. Otherwise GetObjectAt would still report the
             ' freed positions as covered, and InsertCellAt could not place cells there.
             Dim lNewCellLocation As CellLocation

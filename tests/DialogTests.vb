@@ -142,6 +142,7 @@ Public Class DialogTests
                 Assert.Equal("Main:<1>20%<2-3>100px<4+>1*", f.txtNiceString.Text)
                 Assert.Equal(Color.Black, f.cmbEntries.ForeColor)
                 Assert.Equal("Main:<1>20%;<HERE>??? Parse Error!", Validate(f, "Main:<1>20%;abc"))
+                Assert.Equal("20%;<HERE>??? Parse Error!", Validate(f, "20%;<99999999999>10%"))
                 Assert.Equal(Color.Red, f.cmbEntries.ForeColor)
             End Sub)
     End Sub
@@ -167,6 +168,7 @@ Public Class DialogTests
                 Assert.Equal(";1:20%;2:3em;3:3em;4:3em", Validate(f, "20%;3em", 4))
                 Assert.Equal("<1>20%<2>3em", f.txtNiceString.Text)
                 Assert.Equal(";1:20%;2:1*;3:1*;4:1*;5:50px", Validate(f, "20%;<2+>1*;<5>50px", 5))
+                Assert.Equal(";1:10%;2:10%;3:1*;4:1*;5:1*;6:50px", Validate(f, "<1-2>10%;<3+>1*;<6>50px", 6))
             End Sub)
     End Sub
 

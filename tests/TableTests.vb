@@ -64,6 +64,10 @@ Public Class TableTests
 
         lModel.UnMergeCell(0, 0)
         Assert.Equal("a _ c/_ _ f/g h i", Shape(lTable))
+
+        lTable = Table(Parse(Grid("a b/c d[1,2]")))
+        Call New Model(lTable).UnMergeCell(1, 1)
+        Assert.Equal("a b/c d", Shape(lTable))
     End Sub
 
     <Fact>
@@ -84,6 +88,10 @@ Public Class TableTests
 
         Assert.Equal("c _[1,2]/d", Shape(lTable))
         Assert.Equal(2, lModel.NoColumns)
+
+        lTable = Table(Parse(Grid("a b/c d[1,2]")))
+        Call New Model(lTable).DeleteRowAt(1)
+        Assert.Equal("a b", Shape(lTable))
     End Sub
 
     <Fact>
