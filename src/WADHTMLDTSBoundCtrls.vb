@@ -44,16 +44,16 @@ Friend Class WADHTMLDTSBoundComboBox
             End If
             Me.Enabled = True
 
-            mRow = rows(0)  'Keep the datarow and set the handler.
-            ' mRow is already set here, so the TextChanged raised by the assignment below
-            ' reaches the handler, finds equal values and writes nothing. A DBNull VALUE
-            ' cannot convert to String and, like a missing VALUE column, lands in the Catch.
+            ' mRow is set only after the first value is shown, so the change events raised by
+            ' the assignment below write nothing. A DBNull VALUE cannot convert to String and,
+            ' like a missing VALUE column, lands in the Catch; its error text stays out of the row.
             Try 'Throw an error if table doesn't contain a Property's value
                 'The Value property of Web-Combobox must (!) be set before the datasource (this occurs in the Ctrls's BindProperty)
-                Me.Text = mRow("VALUE")
+                Me.Text = rows(0)("VALUE")
             Catch ex As Exception
                 Me.Text = "Access Error!"
             End Try
+            mRow = rows(0)  'Keep the datarow and set the handler.
             ' Assigning a WithEvents field moves the RowChanged handler from the previously
             ' bound table to this one.
             mTable = mRow.Table ' Set the table event handler last, because user might react on this event!
@@ -69,13 +69,13 @@ Friend Class WADHTMLDTSBoundComboBox
             End If
             Me.Enabled = True
 
-            mRow = rows(0)
             Try 'Throw an error if table doesn't contain a Property's value
                 'The Value property of Web-Combobox must (!) be set before the datasource (this occurs in the Ctrls's BindProperty)
-                Me.Text = mRow("VALUE")
+                Me.Text = rows(0)("VALUE")
             Catch ex As Exception
                 Me.Text = "Access Error!"
             End Try
+            mRow = rows(0)
             mTable = mRow.Table ' Set the table event handler last, because user might react on this event!
         End If
 
@@ -164,13 +164,14 @@ Friend Class WADHTMLDTSBoundDataSourceComboBox
             End If
             Me.Enabled = True
 
-            mRow = rows(0)  'Keep the datarow and set the handler.
+            ' mRow is set after the first value is shown, as in WADHTMLDTSBoundComboBox.
             Try 'Throw an error if table doesn't contain a Property's value
                 'The Value property of Web-Combobox must (!) be set before the datasource (this occurs in the Ctrls's BindProperty)
-                Me.SelectedKey = mRow("VALUE")
+                Me.SelectedKey = rows(0)("VALUE")
             Catch ex As Exception
                 Me.SelectedKey = "Access Error!"
             End Try
+            mRow = rows(0)  'Keep the datarow and set the handler.
             mTable = mRow.Table ' Set the table event handler last, because user might react on this event!
         Else
             rows = iBuffer.dtsPropertiesStyles.STYLE.Select("Propertyname = '" & Replace(iPropertyname, "'", "''") & "'")
@@ -184,13 +185,13 @@ Friend Class WADHTMLDTSBoundDataSourceComboBox
             End If
             Me.Enabled = True
 
-            mRow = rows(0)
             Try 'Throw an error if table doesn't contain a Property's value
                 'The Value property of Web-Combobox must (!) be set before the datasource (this occurs in the Ctrls's BindProperty)
-                Me.Text = mRow("VALUE")
+                Me.Text = rows(0)("VALUE")
             Catch ex As Exception
                 Me.SelectedKey = "Access Error!"
             End Try
+            mRow = rows(0)
             mTable = mRow.Table ' Set the table event handler last, because user might react on this event!
         End If
 
@@ -270,12 +271,13 @@ Friend Class WADHTMLDTSBoundHTMLColorEdit
             End If
             Me.Enabled = True
 
-            mRow = rows(0)  'Keep the datarow and set the handler.
+            ' mRow is set after the first value is shown, as in WADHTMLDTSBoundComboBox.
             Try 'Throw an error if table doesn't contain a Property's value
-                Me.Text = mRow("VALUE")
+                Me.Text = rows(0)("VALUE")
             Catch ex As Exception
                 Me.Text = "Access Error!"
             End Try
+            mRow = rows(0)  'Keep the datarow and set the handler.
             mTable = mRow.Table ' Set the table event handler last, because user might react on this event!
         Else
             rows = iBuffer.dtsPropertiesStyles.STYLE.Select("Propertyname = '" & Replace(iPropertyname, "'", "''") & "'")
@@ -289,12 +291,12 @@ Friend Class WADHTMLDTSBoundHTMLColorEdit
             End If
             Me.Enabled = True
 
-            mRow = rows(0)
             Try 'Throw an error if table doesn't contain a Property's value
-                Me.Text = mRow("VALUE")
+                Me.Text = rows(0)("VALUE")
             Catch ex As Exception
                 Me.Text = "Access Error!"
             End Try
+            mRow = rows(0)
             mTable = mRow.Table ' Set the table event handler last, because user might react on this event!
         End If
 
@@ -367,14 +369,14 @@ Public Class WADHTMLDTSBoundImgSelectEdit
             End If
             Me.Enabled = True
 
-            mRow = rows(0)  'Keep the datarow and set the handler.
-            ' Same Catch rule as the drop-downs: a DBNull or missing VALUE shows "Access
-            ' Error!" as the URL.
+            ' Same Catch rule and order as the drop-downs: a DBNull or missing VALUE shows
+            ' "Access Error!" as the URL, and mRow is set only afterwards.
             Try 'Throw an error if table doesn't contain a Property's value
-                Me.URL = mRow("VALUE")
+                Me.URL = rows(0)("VALUE")
             Catch ex As Exception
                 Me.URL = "Access Error!"
             End Try
+            mRow = rows(0)  'Keep the datarow and set the handler.
             mTable = mRow.Table ' Set the table event handler last, because user might react on this event!
         Else
             rows = iBuffer.dtsPropertiesStyles.STYLE.Select("Propertyname = '" & Replace(iPropertyname, "'", "''") & "'")
@@ -388,12 +390,12 @@ Public Class WADHTMLDTSBoundImgSelectEdit
             End If
             Me.Enabled = True
 
-            mRow = rows(0)
             Try 'Throw an error if table doesn't contain a Property's value
-                Me.URL = mRow("VALUE")
+                Me.URL = rows(0)("VALUE")
             Catch ex As Exception
                 Me.URL = "Access Error!"
             End Try
+            mRow = rows(0)
             mTable = mRow.Table ' Set the table event handler last, because user might react on this event!
         End If
 

@@ -132,7 +132,7 @@ Friend Class WADHTMLDTSBoundPackTextedit : Inherits BExBCTextBox
 
                     Text = GetDisplayText()
                 Catch ex As Exception
-                    Text = "Access Error!"
+                    SetTextForced("Access Error!", False)
                 End Try
 
                 mTable = mRow.Table

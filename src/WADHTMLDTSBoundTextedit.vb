@@ -47,14 +47,15 @@ Friend Class WADHTMLDTSBoundTextedit
             'Daten ok - Textbox rein
             Me.Enabled = True
             ' mRow is set before Text, so the first Text assignment already runs TextChanged
-            ' against the bound row. A text equal to VALUE is not written back.
+            ' against the bound row. A text equal to VALUE is not written back, and the error
+            ' text for an unreadable (e.g. null) VALUE is shown without raising TextChanged.
             Me.mRow = rowArr(0)
             'Zugriff auf VALUE Feld
             Try
                 Me.Text = CType(Me.mRow.Item("VALUE"), String)
             Catch ex As Exception
                 'Accessfehler
-                Me.Text = "Access Error!"
+                Me.SetTextForced("Access Error!", False)
             End Try
             ' The table is attached last, so RowChanged events from the initial load are not
             ' received.
@@ -80,7 +81,7 @@ Friend Class WADHTMLDTSBoundTextedit
                 Me.Text = CType(Me.mRow.Item("VALUE"), String)
             Catch ex As Exception
                 'Accessfehler
-                Me.Text = "Access Error!"
+                Me.SetTextForced("Access Error!", False)
             End Try
             Me.mTable = Me.mRow.Table
         End If
@@ -173,7 +174,7 @@ Friend Class WADHTMLDTSBoundURLTextedit
                 Me.Text = GetRealValue(tempText)
             Catch ex As Exception
                 'Accessfehler
-                Me.Text = "Access Error!"
+                Me.SetTextForced("Access Error!", False)
             End Try
             Me.mTable = Me.mRow.Table
         Else
@@ -200,7 +201,7 @@ Friend Class WADHTMLDTSBoundURLTextedit
                 Me.Text = GetRealValue(tempText)
             Catch ex As Exception
                 'Accessfehler
-                Me.Text = "Access Error!"
+                Me.SetTextForced("Access Error!", False)
             End Try
             Me.mTable = Me.mRow.Table
         End If

@@ -151,6 +151,35 @@ Public Class CustomEditorTests
         Assert.True(File.Exists(Path.Combine(Path.GetTempPath, "bw/MIME/sap/bw/mime/logo.gif")))
     End Sub
 
+    <Fact>
+    Public Sub EditorsShowANullValueWithoutWritingIt()
+        Dim lDoc As mshtml.HTMLDocument = Parse("<img id=""i"" src=""a.gif"" alt=""A"" align=""left""><div id=""d"" class=""box"" style=""background-color: red"">x</div>" &
+                                                "<script id=""s"" language=""VBScript"">x</script>")
+        Dim lNulled As New List(Of DataRow)
+        Dim lReset As Action(Of IWADHTMLElementManipulator, String, String()) =
+            Sub(iEditor, iId, iNames)
+                Dim lBuffer As New WADHTMLElementBuffer(lDoc.getElementById(iId))
+                For Each lName As String In iNames
+                    Dim lRow As DataRow = If(lBuffer.dtsPropertiesStyles.ELEMENT.Select("PROPERTYNAME = '" & lName & "'").FirstOrDefault,
+                                             lBuffer.dtsPropertiesStyles.STYLE.Select("PROPERTYNAME = '" & lName & "'")(0))
+                    lRow("VALUE") = DBNull.Value
+                    lNulled.Add(lRow)
+                Next
+                iEditor.ResetTag(lBuffer, False)
+            End Sub
+        Using lPicture As New ctlEditPicture, lDiv As New WADctlHTMLEditDiv, lScript As New WADctlHTMLEditScript
+            lReset(lPicture, "i", {"src", "alt", "align"})
+            Assert.Equal("Access Error!", lPicture.txtAlternate.Text)
+            Assert.Equal("Access Error!", lPicture.txtURL.Text)
+            lReset(lDiv, "d", {"className", "backgroundColor"})
+            Assert.Equal("Access Error!", lDiv.txtBGColor.Text)
+            Assert.Equal("Access Error!", lDiv.cmbClassName.Text)
+            lReset(lScript, "s", {"language"})
+            Assert.Equal("Access Error!", lScript.cmbLanguage.Text)
+        End Using
+        Assert.All(lNulled, Sub(r) Assert.True(r.IsNull("VALUE"), CStr(r("PROPERTYNAME"))))
+    End Sub
+
     Private Shared Sub PickInValueHelp(ByVal iPicker As Control, ByVal iService As String, ByVal iXml As String)
         AnsweringDialog(Sub() Find(Of Button)(iPicker, "btnPickURL").PerformClick(), iService,
                         Sub(f)
