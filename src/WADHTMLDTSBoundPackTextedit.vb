@@ -34,8 +34,10 @@ Friend Class WADHTMLDTSBoundPackTextedit : Inherits BExBCTextBox
             Return mActualText
         End Get
         Set(ByVal Value As String)
-            ' Packed values are shown as "[command]" or "[text]". Other values, and packed values
-            ' of the XML type, leave Text unchanged.
+            ' Packed values are shown as "[command]" or "[text]" and written to the row here,
+            ' since the placeholder may already be shown. Other values, and packed values of the
+            ' XML type, leave Text unchanged and are not written here, where the old Text would
+            ' replace them; the caller shows them next.
             mActualText = Value
             If common.BExXMLServices.BExXMLDoc.isPackedAttribute(Value) Then
                 Select Case mFieldType
@@ -44,9 +46,9 @@ Friend Class WADHTMLDTSBoundPackTextedit : Inherits BExBCTextBox
                     Case WADHTMLDTSBoundLinkUrlPicker.EnumFieldType.TEXT
                         Text = mConstants(1)
                 End Select
-            End If
-            If Not mInTextChange Then
-                WADHTMLDTSBoundTextedit_TextChanged(Nothing, Nothing)
+                If Not mInTextChange Then
+                    WADHTMLDTSBoundTextedit_TextChanged(Nothing, Nothing)
+                End If
             End If
         End Set
     End Property

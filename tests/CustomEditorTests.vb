@@ -214,6 +214,11 @@ Public Class CustomEditorTests
             Sub(d)
                 Dim lEditor As ctlEditHyperlink = FindType(Of ctlEditHyperlink)(d)
                 Assert.Equal("old.htm", lEditor.txtURL.txtURL.Text)
+                Dim lAttributes As WADctlAlterAttributes = ShowTab(d, 1).ctlAttributes
+                lAttributes.txtPropertyName.Text = "href"
+                EditGridCell(lAttributes.dtgAttributes, 0, 1, "grid.htm")
+                Assert.Equal("grid.htm", lEditor.txtURL.txtURL.Text)
+                Assert.Equal("grid.htm", lAttributes.dtvAttributes(0)("VALUE"))
                 lEditor.txtURL.txtURL.Text = "new.htm"
                 d.btnOK.PerformClick()
             End Sub)
@@ -252,10 +257,12 @@ Public Class CustomEditorTests
 
     <Fact>
     Public Sub OpeningAndOKWithoutAnEditLeavesTheElementAsItWas()
-        Dim lImg As IHTMLElement = Parse("<img id=""i"" src=""a.png"" alt=""x"">").getElementById("i")
-        Dim lBefore As String = lImg.outerHTML
-        EditInDialog(lImg, Sub(d) d.btnOK.PerformClick())
-        Assert.Equal(lBefore, lImg.outerHTML)
+        Dim lDoc As mshtml.HTMLDocument = Parse("<img id=""i"" src=""a.png"" alt=""x""><a id=""a"" href=""file://" & Path.GetTempPath & "bw/MIME/sap/bw/mime/x.htm"">x</a>")
+        For Each lElement As IHTMLElement In {lDoc.getElementById("i"), lDoc.getElementById("a")}
+            Dim lBefore As String = lElement.outerHTML
+            EditInDialog(lElement, Sub(d) d.btnOK.PerformClick())
+            Assert.Equal(lBefore, lElement.outerHTML)
+        Next
     End Sub
 
 End Class
