@@ -15,7 +15,8 @@ Friend Class WADHTMLDTSBoundNumericUpDown : Inherits NumericUpDown
 
     ''' <summary>
     ''' Set while this control writes the row, so its own RowChanged echo is ignored instead of
-    ''' being parsed back into Value.
+    ''' being parsed back into Value, and while it shows a row change, so the number shown is
+    ''' not written back over the row's value (and its unit).
     ''' </summary>
     Private mChanging As Boolean = False
 
@@ -85,7 +86,7 @@ Friend Class WADHTMLDTSBoundNumericUpDown : Inherits NumericUpDown
     ''' Both this handler and ValueChanged write Value as a decimal string to the bound row.
     ''' </summary>
     Private Sub WADHTMLDTSBoundTextedit_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.TextChanged
-        If mRow Is Nothing Then
+        If mRow Is Nothing OrElse mChanging Then
             Return
         End If
         mChanging = True
@@ -104,18 +105,24 @@ Friend Class WADHTMLDTSBoundNumericUpDown : Inherits NumericUpDown
             Return
         End If
         If e.Row Is mRow Then
-            If mTableType = EnumWADDTSTableType.Elements Then
-                ' Value must lie between Minimum and Maximum, or the assignment throws.
-                Value = ParseInt(CType(mRow, WADHTMLElementProperties.ELEMENTRow).VALUE)
-            Else
-                Value = ParseInt(CType(mRow, WADHTMLElementProperties.STYLERow).VALUE)
-            End If
-
+            mChanging = True
+            ' A null VALUE, or one outside Minimum and Maximum, shows the error text as in
+            ' BindProperty.
+            Try
+                If mTableType = EnumWADDTSTableType.Elements Then
+                    Value = ParseInt(CType(mRow, WADHTMLElementProperties.ELEMENTRow).VALUE)
+                Else
+                    Value = ParseInt(CType(mRow, WADHTMLElementProperties.STYLERow).VALUE)
+                End If
+            Catch ex As Exception
+                Me.Text = "Access Error!"
+            End Try
+            mChanging = False
         End If
     End Sub
 
     Private Sub WADHTMLDTSBoundNumericUpDown_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ValueChanged
-        If mRow Is Nothing Then
+        If mRow Is Nothing OrElse mChanging Then
             Return
         End If
         mChanging = True

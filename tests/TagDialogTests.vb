@@ -156,6 +156,21 @@ Public Class TagDialogTests
     End Sub
 
     <Fact>
+    Public Sub BorderWidthBoxShowsAStyleEditAndKeepsItsUnit()
+        Dim lDiv As IHTMLElement = Parse(cDiv).getElementById("d1")
+        EditInDialog(lDiv,
+            Sub(d)
+                Dim lStyles As WADctlAlterStyles = ShowTab(d, 2).ctlStyles
+                lStyles.txtPropertyName.Text = "borderWidth"
+                EditGridCell(lStyles.dtgStyles, 0, 1, "3px")
+                Assert.Equal(3D, FindType(Of WADctlHTMLEditDiv)(d).nudBorder.Value)
+                Assert.Equal("3px", lStyles.dtvStyles(0)("VALUE"))
+                d.btnOK.PerformClick()
+            End Sub)
+        Assert.Contains("border-width: 3px", lDiv.outerHTML)
+    End Sub
+
+    <Fact>
     Public Sub CommentsAndBWItemsGetTheirViews()
         Dim lDoc As mshtml.HTMLDocument = Parse("<!-- note --><div id=""bw"" sapbwtemp=""x"" alt=""Chart"" title=""Sales""></div>")
         Dim lComment As IHTMLElement = CType(CType(lDoc.body.children, IHTMLElementCollection).item(0), IHTMLElement)
