@@ -187,7 +187,7 @@ Friend Class WADHTMLDTSBoundDataSourceComboBox
 
             Try 'Throw an error if table doesn't contain a Property's value
                 'The Value property of Web-Combobox must (!) be set before the datasource (this occurs in the Ctrls's BindProperty)
-                Me.Text = rows(0)("VALUE")
+                Me.SelectedKey = rows(0)("VALUE")
             Catch ex As Exception
                 Me.SelectedKey = "Access Error!"
             End Try
