@@ -87,6 +87,8 @@ Partial Friend Class WADHTMLDTSBoundUrlPicker
             ' Set through txtURL, whose TextChanged handler stores the new URL in the bound row.
             Me.txtURL.Text = "bwmimerep://" & tempMimeImage.FullMimePath
         End If
+        ' A form shown modally is not disposed when it closes.
+        mimeBrowser.Dispose()
     End Sub
 
     Friend Sub BindProperty(ByVal iPropertyname As String, ByVal iTableType As EnumWADDTSTableType, ByVal iBuffer As WADHTMLElementBuffer)
