@@ -206,6 +206,35 @@ Public Class CustomEditorTests
         Assert.True(File.Exists(Path.Combine(Path.GetTempPath, "bw/MIME/sap/bw/mime/logo.gif")))
     End Sub
 
+    <Fact>
+    Public Sub EditorsShowANullValueWithoutWritingIt()
+        Dim lDoc As mshtml.HTMLDocument = Parse("<img id=""i"" src=""a.gif"" alt=""A"" align=""left""><div id=""d"" class=""box"" style=""background-color: red"">x</div>" &
+                                                "<script id=""s"" language=""VBScript"">x</script>")
+        Dim lNulled As New List(Of DataRow)
+        Dim lReset As Action(Of IWADHTMLElementManipulator, String, String()) =
+            Sub(iEditor, iId, iNames)
+                Dim lBuffer As New WADHTMLElementBuffer(lDoc.getElementById(iId))
+                For Each lName As String In iNames
+                    Dim lRow As DataRow = If(lBuffer.dtsPropertiesStyles.ELEMENT.Select("PROPERTYNAME = '" & lName & "'").FirstOrDefault,
+                                             lBuffer.dtsPropertiesStyles.STYLE.Select("PROPERTYNAME = '" & lName & "'")(0))
+                    lRow("VALUE") = DBNull.Value
+                    lNulled.Add(lRow)
+                Next
+                iEditor.ResetTag(lBuffer, False)
+            End Sub
+        Using lPicture As New ctlEditPicture, lDiv As New WADctlHTMLEditDiv, lScript As New WADctlHTMLEditScript
+            lReset(lPicture, "i", {"src", "alt", "align"})
+            Assert.Equal("Access Error!", lPicture.txtAlternate.Text)
+            Assert.Equal("Access Error!", lPicture.txtURL.Text)
+            lReset(lDiv, "d", {"className", "backgroundColor"})
+            Assert.Equal("Access Error!", lDiv.txtBGColor.Text)
+            Assert.Equal("Access Error!", lDiv.cmbClassName.Text)
+            lReset(lScript, "s", {"language"})
+            Assert.Equal("Access Error!", lScript.cmbLanguage.Text)
+        End Using
+        Assert.All(lNulled, Sub(r) Assert.True(r.IsNull("VALUE"), CStr(r("PROPERTYNAME"))))
+    End Sub
+
     Private Shared Sub PickInValueHelp(ByVal iPicker As Control, ByVal iService As String, ByVal iXml As String)
         AnsweringDialog(Sub() Find(Of Button)(iPicker, "btnPickURL").PerformClick(), iService,
                         Sub(f)
@@ -240,6 +269,11 @@ Public Class CustomEditorTests
             Sub(d)
                 Dim lEditor As ctlEditHyperlink = FindType(Of ctlEditHyperlink)(d)
                 Assert.Equal("old.htm", lEditor.txtURL.txtURL.Text)
+                Dim lAttributes As WADctlAlterAttributes = ShowTab(d, 1).ctlAttributes
+                lAttributes.txtPropertyName.Text = "href"
+                EditGridCell(lAttributes.dtgAttributes, 0, 1, "grid.htm")
+                Assert.Equal("grid.htm", lEditor.txtURL.txtURL.Text)
+                Assert.Equal("grid.htm", lAttributes.dtvAttributes(0)("VALUE"))
                 lEditor.txtURL.txtURL.Text = "new.htm"
                 d.btnOK.PerformClick()
             End Sub)
@@ -278,10 +312,12 @@ Public Class CustomEditorTests
 
     <Fact>
     Public Sub OpeningAndOKWithoutAnEditLeavesTheElementAsItWas()
-        Dim lImg As IHTMLElement = Parse("<img id=""i"" src=""a.png"" alt=""x"">").getElementById("i")
-        Dim lBefore As String = lImg.outerHTML
-        EditInDialog(lImg, Sub(d) d.btnOK.PerformClick())
-        Assert.Equal(lBefore, lImg.outerHTML)
+        Dim lDoc As mshtml.HTMLDocument = Parse("<img id=""i"" src=""a.png"" alt=""x""><a id=""a"" href=""file://" & Path.GetTempPath & "bw/MIME/sap/bw/mime/x.htm"">x</a>")
+        For Each lElement As IHTMLElement In {lDoc.getElementById("i"), lDoc.getElementById("a")}
+            Dim lBefore As String = lElement.outerHTML
+            EditInDialog(lElement, Sub(d) d.btnOK.PerformClick())
+            Assert.Equal(lBefore, lElement.outerHTML)
+        Next
     End Sub
 
 End Class
