@@ -53,9 +53,9 @@ Public Class WADctlTableSize
                 nudHeaderRows.Maximum = mRows
             End If
 
-            ' Callers must pass 1 to 100 rows, matching cMAXROWS.
+            ' Callers must pass 1 to cMAXROWS rows.
             Log.Debug.Assert(Value > 0, "No information provided", "")
-            Log.Debug.Assert(Value <= 100, "No information provided", "")
+            Log.Debug.Assert(Value <= cMAXROWS, "No information provided", "")
             '21793 "Grow" nudRows.Value = Value should not cause ValueChanged event code to run
             '"Grow" method will set mRows
             Dim myNUDSetbyMe As Boolean = mNUDSetByMe
@@ -73,7 +73,7 @@ Public Class WADctlTableSize
         Set(ByVal Value As Integer)
             mCols = Value
             Log.Debug.Assert(Value > 0, "No information provided", "")
-            Log.Debug.Assert(Value <= 100, "No information provided", "")
+            Log.Debug.Assert(Value <= cMAXCOLS, "No information provided", "")
             '21793 "Grow" nudCols.Value = Value should not cause ValueChanged event code to run
             '"Grow" method will set mCols
             Dim myNUDSetbyMe As Boolean = mNUDSetByMe
