@@ -29,11 +29,11 @@ Public Class FormTestTable
     ''' KeyPreview is set, so the form sees keys before its controls. One keystroke raises both
     ''' KeyDown and KeyPress, showing two message boxes.
     ''' </summary>
-    Private Sub Einfach_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub FormTestTable_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Message.MsgBox("keydown on Form ")
     End Sub
 
-    Private Sub Einfach_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
+    Private Sub FormTestTable_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
         Message.MsgBox("keypress" + e.KeyChar)
     End Sub
 #End Region

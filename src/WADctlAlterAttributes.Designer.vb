@@ -15,7 +15,7 @@ Partial Friend Class WADctlAlterAttributes
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents dtgAttributes As DrameVel.Bi.Et.WAD.UI.Forms.DataGrid
-    Friend WithEvents dstFriend As DrameVel.Bi.Et.WAD.UI.Forms.DataGridTableStyle
+    Friend WithEvents dstAttributes As DrameVel.Bi.Et.WAD.UI.Forms.DataGridTableStyle
     Friend WithEvents dcoProperty As DrameVel.Bi.Et.WAD.UI.Forms.DataGridTextBoxColumn
     Friend WithEvents dcoValue As DrameVel.Bi.Et.WAD.UI.Forms.DataGridTextBoxColumn
     Friend WithEvents txtPropertyName As DrameVel.Bi.Et.WAD.UI.Forms.TextBox
@@ -38,7 +38,7 @@ Partial Friend Class WADctlAlterAttributes
         Me.components = New System.ComponentModel.Container()
         Me.dtgAttributes = New DrameVel.Bi.Et.WAD.UI.Forms.DataGrid()
         Me.dtvAttributes = New System.Data.DataView()
-        Me.dstFriend = New DrameVel.Bi.Et.WAD.UI.Forms.DataGridTableStyle()
+        Me.dstAttributes = New DrameVel.Bi.Et.WAD.UI.Forms.DataGridTableStyle()
         Me.dcoProperty = New DrameVel.Bi.Et.WAD.UI.Forms.DataGridTextBoxColumn()
         Me.dcoValue = New DrameVel.Bi.Et.WAD.UI.Forms.DataGridTextBoxColumn()
         Me.dcoType = New DrameVel.Bi.Et.WAD.UI.Forms.DataGridTextBoxColumn()
@@ -70,23 +70,23 @@ Partial Friend Class WADctlAlterAttributes
         Me.dtgAttributes.RowHeaderWidth = 15
         Me.dtgAttributes.Size = New System.Drawing.Size(642, 322)
         Me.dtgAttributes.TabIndex = 40040
-        Me.dtgAttributes.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.dstFriend})
+        Me.dtgAttributes.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.dstAttributes})
         '
         'dtvAttributes
         '
         Me.dtvAttributes.AllowNew = False
         '
-        'dstFriend
+        'dstAttributes
         '
-        Me.dstFriend.AlternatingBackColor = System.Drawing.SystemColors.Info
-        Me.dstFriend.DataGrid = Me.dtgAttributes
-        Me.dstFriend.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.dcoProperty, Me.dcoValue, Me.dcoType, Me.dcoInterfaceName})
-        Me.dstFriend.HeaderFont = New System.Drawing.Font(DrameVel.Bi.Et.WAD.WADConst.GlobalConst.Fonts.EnhancedFontFamily, 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.dstFriend.HeaderForeColor = System.Drawing.SystemColors.ControlText
-        Me.dstFriend.MappingName = "ELEMENT"
-        Me.dstFriend.PreferredRowHeight = 12
-        Me.dstFriend.RowHeadersVisible = False
-        Me.dstFriend.RowHeaderWidth = 15
+        Me.dstAttributes.AlternatingBackColor = System.Drawing.SystemColors.Info
+        Me.dstAttributes.DataGrid = Me.dtgAttributes
+        Me.dstAttributes.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.dcoProperty, Me.dcoValue, Me.dcoType, Me.dcoInterfaceName})
+        Me.dstAttributes.HeaderFont = New System.Drawing.Font(DrameVel.Bi.Et.WAD.WADConst.GlobalConst.Fonts.EnhancedFontFamily, 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.dstAttributes.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.dstAttributes.MappingName = "ELEMENT"
+        Me.dstAttributes.PreferredRowHeight = 12
+        Me.dstAttributes.RowHeadersVisible = False
+        Me.dstAttributes.RowHeaderWidth = 15
         '
         'dcoProperty
         '

@@ -14,7 +14,7 @@ Partial Class WADctlAlterStyles
     End Sub
 
     Friend WithEvents dtgStyles As dramevel.bi.et.wad.ui.Forms.DataGrid
-    Friend WithEvents dstFriend As dramevel.bi.et.wad.ui.Forms.DataGridTableStyle
+    Friend WithEvents dstStyles As dramevel.bi.et.wad.ui.Forms.DataGridTableStyle
     Friend WithEvents dcoProperty As dramevel.bi.et.wad.ui.Forms.DataGridTextBoxColumn
     Friend WithEvents dcoValue As dramevel.bi.et.wad.ui.Forms.DataGridTextBoxColumn
     Friend WithEvents txtPropertyName As dramevel.bi.et.wad.ui.Forms.TextBox
@@ -38,7 +38,7 @@ Partial Class WADctlAlterStyles
         Me.components = New System.ComponentModel.Container()
         Me.dtgStyles = New dramevel.bi.et.wad.ui.Forms.DataGrid()
         Me.dtvStyles = New System.Data.DataView()
-        Me.dstFriend = New dramevel.bi.et.wad.ui.Forms.DataGridTableStyle()
+        Me.dstStyles = New dramevel.bi.et.wad.ui.Forms.DataGridTableStyle()
         Me.dcoProperty = New dramevel.bi.et.wad.ui.Forms.DataGridTextBoxColumn()
         Me.dcoValue = New dramevel.bi.et.wad.ui.Forms.DataGridTextBoxColumn()
         Me.txtPropertyName = New dramevel.bi.et.wad.ui.Forms.TextBox()
@@ -69,23 +69,23 @@ Partial Class WADctlAlterStyles
         Me.dtgStyles.RowHeaderWidth = 15
         Me.dtgStyles.Size = New System.Drawing.Size(642, 322)
         Me.dtgStyles.TabIndex = 40040
-        Me.dtgStyles.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.dstFriend})
+        Me.dtgStyles.TableStyles.AddRange(New System.Windows.Forms.DataGridTableStyle() {Me.dstStyles})
         '
         'dtvStyles
         '
         Me.dtvStyles.AllowNew = False
         '
-        'dstFriend
+        'dstStyles
         '
-        Me.dstFriend.AlternatingBackColor = System.Drawing.SystemColors.Info
-        Me.dstFriend.DataGrid = Me.dtgStyles
-        Me.dstFriend.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.dcoProperty, Me.dcoValue})
-        Me.dstFriend.HeaderFont = New System.Drawing.Font(dramevel.bi.et.wad.wadconst.GlobalConst.Fonts.EnhancedFontFamily, 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.dstFriend.HeaderForeColor = System.Drawing.SystemColors.ControlText
-        Me.dstFriend.MappingName = "STYLE"
-        Me.dstFriend.PreferredRowHeight = 12
-        Me.dstFriend.RowHeadersVisible = False
-        Me.dstFriend.RowHeaderWidth = 15
+        Me.dstStyles.AlternatingBackColor = System.Drawing.SystemColors.Info
+        Me.dstStyles.DataGrid = Me.dtgStyles
+        Me.dstStyles.GridColumnStyles.AddRange(New System.Windows.Forms.DataGridColumnStyle() {Me.dcoProperty, Me.dcoValue})
+        Me.dstStyles.HeaderFont = New System.Drawing.Font(dramevel.bi.et.wad.wadconst.GlobalConst.Fonts.EnhancedFontFamily, 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.dstStyles.HeaderForeColor = System.Drawing.SystemColors.ControlText
+        Me.dstStyles.MappingName = "STYLE"
+        Me.dstStyles.PreferredRowHeight = 12
+        Me.dstStyles.RowHeadersVisible = False
+        Me.dstStyles.RowHeaderWidth = 15
         '
         'dcoProperty
         '

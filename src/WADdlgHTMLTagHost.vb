@@ -370,7 +370,7 @@ Public Class WADdlgHTMLTagHost
 #End Region
 
 #Region "Tree view Functions"
-    Private Sub rbnSiblings_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSiblings.CheckedChanged
+    Private Sub chkSiblings_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSiblings.CheckedChanged
         ' Programmatic changes during a fill are ignored. Checking the box shows the siblings,
         ' unchecking it the children.
         If mFillingTree = False Then
