@@ -527,7 +527,7 @@ Public Class WADHTMLElementBuffer
                         If RejectedValue = Nothing Then
                             RejectedValue = "(null)"
                         End If
-                        Message.MsgBox(WADR3Text.WADText("842", "The attempt to set the CSS Style property '&1' with value '&2' has failed.", theStyle.PROPERTYNAME, CType(PropObject, String)) & vbCrLf &
+                        Message.MsgBox(WADR3Text.WADText("842", "The attempt to set the CSS Style property '&1' with value '&2' has failed.", theStyle.PROPERTYNAME, PropObject) & vbCrLf &
                             WADR3Text.WADText("843", "This value cannot be commited to the HTML document and will be left unchanged at '&1'.", RejectedValue) & vbCrLf & _
                             WADR3Text.WADText("844", "Please pay attention to the documentation for tag '&1'.", CType(TheObject, mshtml.IHTMLDOMNode).nodeName), MsgBoxStyle.Exclamation, WADR3Text.WADText("845", "Wrong CSS Style Property Value"))
                         ReturnValue = False
@@ -654,7 +654,7 @@ Public Class WADHTMLElementBuffer
                             If RemainingValue = Nothing Then
                                 RemainingValue = "(null)"
                             End If
-                            Message.MsgBox(WADR3Text.WADText("846", "The attempt to set the Attribute property '&1' with value '&2' has failed.", theProp.PROPERTYNAME, CType(PropObject, String)) & vbCrLf &
+                            Message.MsgBox(WADR3Text.WADText("846", "The attempt to set the Attribute property '&1' with value '&2' has failed.", theProp.PROPERTYNAME, PropObject) & vbCrLf &
                                   WADR3Text.WADText("847", "This value cannot be commited to the HTML document and will be left unchanged at '&1'.", RemainingValue) & vbCrLf & _
                                  WADR3Text.WADText("848", "Please pay attention to the documentation for tag '&1'.", CType(TheObject, mshtml.IHTMLDOMNode).nodeName), MsgBoxStyle.Exclamation, WADR3Text.WADText("849", "Wrong Attribute Property Value"))
 

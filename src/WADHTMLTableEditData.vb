@@ -313,7 +313,7 @@ Friend Class WADHTMLTableEditData
             For Each Token In mTokenList
                 mHasStar = mHasStar Or Token.WidthType = WidthToken.EnumWidthType.Star
                 If Token.TKType = WidthToken.EnumTokenType.VarRange Then PlusToken += 1
-                If Token.WidthType = WidthToken.EnumWidthType.Percent Then PercentSum += CInt(Token.WidthInt)
+                If Token.WidthType = WidthToken.EnumWidthType.Percent Then PercentSum += Token.WidthInt
 
                 If CurrentEnd > Token.LowerBound(CurrentEnd) Then
                     mErrorMessage = "Column indices must be monotonous (" & CurrentEnd.ToString & ")"
@@ -421,10 +421,10 @@ Friend Class WADHTMLTableEditData
     ''' </summary>
     Public Sub New(ByVal iTable As IHTMLTable)
         ' read the data from the dhtml object
-        If Not CType(iTable.width, Object) Is Nothing Then
+        If Not iTable.width Is Nothing Then
             fTableWidth.Value = CType(iTable.width, String)
         End If
-        If Not CType(iTable.height, Object) Is Nothing Then
+        If Not iTable.height Is Nothing Then
             fTableHeight.Value = CType(iTable.height, String)
         End If
         fTableNoRows.Value = iTable.rows.length

@@ -264,7 +264,7 @@ Public Class WADctlWADHTMLControl
 
     Public Sub NavigateURL(ByVal iURL As String)
 
-        mAxCWADMXBrowser21.NavigateURL(CStr(iURL))
+        mAxCWADMXBrowser21.NavigateURL(iURL)
 
 
     End Sub

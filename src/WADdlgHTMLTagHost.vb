@@ -362,7 +362,7 @@ Public Class WADdlgHTMLTagHost
         FillExpandedArea()
         ' The tree is filled before the editor control is reset. txtTag shows the trimmed
         ' outer HTML.
-        TxtTagText = CType(mBuffer.HTMLElement.outerHTML, String).Trim
+        TxtTagText = mBuffer.HTMLElement.outerHTML.Trim
 
         CType(ctlEditTag, IWADHTMLElementManipulator).ResetTag(mBuffer, isInsertion)
     End Sub
@@ -440,7 +440,7 @@ Public Class WADdlgHTMLTagHost
         If lIsOK = False Then
             ' Yes keeps the dialog open to correct inputs. No closes with OK although invalid
             ' properties stay uncommitted.
-            Dim lResult As MsgBoxResult = Message.MsgBox(WADR3Text.WADText("839", "Do you want to correct your inputs?") & Chr(13) & Chr(10) & WADR3Text.WADText("840", "All invalid properties will be not commited!"), _
+            Dim lResult As MsgBoxResult = Message.MsgBox(WADR3Text.WADText("839", "Do you want to correct your inputs?") & vbCrLf & WADR3Text.WADText("840", "All invalid properties will be not commited!"), _
                 MsgBoxStyle.YesNo, WADR3Text.WADText("841", "Invalid Properties"))
             If lResult = MsgBoxResult.Yes Then
                 Exit Sub

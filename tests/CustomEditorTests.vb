@@ -152,7 +152,7 @@ Public Class CustomEditorTests
                            lRows.RemoveAt(2)
                            lRows.RemoveAt(1)
                        End Sub)
-        Assert.Equal(1, CType(CType(lDoc.documentElement, IHTMLElement2).getElementsByTagName("LINK"), IHTMLElementCollection).length)
+        Assert.Equal(1, CType(lDoc.documentElement, IHTMLElement2).getElementsByTagName("LINK").length)
     End Sub
 
     <Fact>

@@ -144,7 +144,7 @@ Public Class TagDialogTests
     <Fact>
     Public Sub BodyEditorSetsTheBorderStyleFromTheWidth()
         Dim lDoc As mshtml.HTMLDocument = Parse("")
-        CType(lDoc.body, IHTMLElement).setAttribute("style", "width: 500px; border-width: 1px; border-style: solid")
+        lDoc.body.setAttribute("style", "width: 500px; border-width: 1px; border-style: solid")
         EditInDialog(lDoc.body,
             Sub(d)
                 Dim lEditor As WADctlHTMLEditBody = FindType(Of WADctlHTMLEditBody)(d)
