@@ -276,7 +276,6 @@ Public Class WADHTMLElementBuffer
 
 
             myFilter = New System.Reflection.TypeFilter(AddressOf MyInterfaceFilter)
-            dtsPropertiesStyles.ELEMENT.Clear()
             ' Must include all non-readonly attributes that are in IHTMLELement
             myType = GetType(mshtml.IHTMLElement)
             For typeIdx = 0 To MSHTMLTypes.Length - 1
