@@ -17,13 +17,8 @@ Friend Class WADdlgHTMLMaintainTableStyles
         mDTS.TABLESTYLES.AcceptChanges()
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        ' Restores the rows accepted on load.
-        mDTS.TABLESTYLES.RejectChanges()
-    End Sub
-
     Private Sub WADdlgHTMLMaintainTableStyles_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        ' The close box dismisses the dialog as Cancel does.
+        ' Cancel and the close box restore the rows accepted on load.
         If Me.DialogResult <> System.Windows.Forms.DialogResult.OK Then mDTS.TABLESTYLES.RejectChanges()
     End Sub
 
